@@ -1,0 +1,7 @@
+Namespace ELROVEX
+Module UpgradeSupport
+
+    Friend AutoCADAcadApplication_definst As New AutoCAD.AcadApplication
+End Module
+
+End Namespace
