@@ -19,7 +19,7 @@ Module Module1
     Public Form10 As New Form10立方ToolBox
     Public Form18 As New Form18木工翻样下料工具
     Public Form19 As New Form19斜屋面布置高程点
-    Public Form19xwmjs As New Form19斜屋面计算
+    Public Form19xwmjs As New Form19斜屋面布置高程点
     Public Form20ercjs As New Form20二次结构计算
     Public AppFullName As String
     Public AppDisk As String

@@ -1,0 +1,9 @@
+namespace AutoCAD
+{
+    /// <summary>
+    /// How IntersectWith extends the two entities.
+    /// </summary>
+    public enum AcExtendOption
+    {
+    }
+}

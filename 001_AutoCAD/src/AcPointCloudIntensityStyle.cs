@@ -1,0 +1,9 @@
+namespace AutoCAD
+{
+    /// <summary>
+    /// The colour scheme a point cloud uses for intensity.
+    /// </summary>
+    public enum AcPointCloudIntensityStyle
+    {
+    }
+}

@@ -1,0 +1,9 @@
+namespace AutoCAD
+{
+    /// <summary>
+    /// An object's extension dictionary.
+    /// </summary>
+    public interface AcadDictionary
+    {
+    }
+}

@@ -1,0 +1,9 @@
+namespace AutoCAD
+{
+    /// <summary>
+    /// One loaded menu group.
+    /// </summary>
+    public interface AcadMenuGroup
+    {
+    }
+}

@@ -1,0 +1,9 @@
+namespace AutoCAD
+{
+    /// <summary>
+    /// A point-cloud entity; IAcadPointCloud2 extends it.
+    /// </summary>
+    public interface IAcadPointCloud
+    {
+    }
+}

@@ -1,0 +1,8 @@
+Namespace AutoCAD
+''' <summary>
+''' 选择集
+''' </summary>
+Public Interface AcadSelectionSet
+    Inherits IAcadSelectionSet
+End Interface
+End Namespace

@@ -1,0 +1,5 @@
+Namespace ELROVEX
+Public Class Form10立方ToolBox
+    Inherits System.Windows.Forms.Form
+End Class
+End Namespace
