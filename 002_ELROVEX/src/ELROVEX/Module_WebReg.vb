@@ -65,6 +65,8 @@ Module Module_WebReg
     End Function
 
     Public Function GetCpuid() As String
+        ' Where the system has no management service the id stays empty.
+        On Error Resume Next
         Dim mysh As ManagementObjectSearcher = New ManagementObjectSearcher("SELECT * FROM Win32_Processor")
         Dim str = ""
         For Each mo As ManagementObject In mysh.Get()

@@ -1,0 +1,41 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Test helpers: a fresh drawing in the AutoCAD stand-in, connected as GetAcadApp connects it, the
+''' user's answers to its prompts, and what it printed.
+''' </summary>
+Public Module Cad
+    ''' <summary>
+    ''' Loads the drawing (one entity per line) into a new stand-in instance and returns what it prints.
+    ''' </summary>
+    Public Function OpenDrawing(ParamArray lines() As String) As StringWriter
+        Dim drawing As String = Path.GetTempFileName()
+        File.WriteAllLines(drawing, lines)
+        Environment.SetEnvironmentVariable("ACAD_DRAWING", drawing)
+        AcadApp = CreateObject(AcAppNo)
+        Thisdrawing = AcadApp.ActiveDocument
+        AcadHwnd = AcadApp.HWND32
+        Dim printed As New StringWriter
+        Console.SetOut(printed)
+        Return printed
+    End Function
+
+    ''' <summary>
+    ''' The user's answers, one line each.
+    ''' </summary>
+    Public Sub Answer(ParamArray lines() As String)
+        Console.SetIn(New StringReader(String.Join(vbLf, lines) & vbLf))
+    End Sub
+
+    ''' <summary>
+    ''' The texts in model space, in drawing order.
+    ''' </summary>
+    Public Function Texts() As List(Of AutoCAD.AcadText)
+        Dim found As New List(Of AutoCAD.AcadText)
+        For index As Integer = 0 To Thisdrawing.ModelSpace.Count - 1
+            Dim ent As AutoCAD.AcadEntity = Thisdrawing.ModelSpace.Item(index)
+            If ent.ObjectName = "AcDbText" Then found.Add(ent)
+        Next
+        Return found
+    End Function
+End Module
