@@ -49,10 +49,10 @@ Public Class Form6修改与数据处理
             For i = 0 To Sset.Count - 1
                 TextObj = Sset.Item(i)
                 Text1 = TextObj.TextString
-                ' Only notes in the dorrezo_宋体 style, on a layer starting 小锤蓝图 and ending 文字 that
+                ' Only notes in the dorrezo_宋体 style, on a layer starting syvarix and ending 文字 that
                 ' contains 面积, are summed. Notes already holding a total (containing 平方米) are
                 ' never added again.
-                If TextObj.StyleName <> "dorrezo_宋体" Or VBAPI.Left(TextObj.Layer, 4) <> "小锤蓝图" Or VBAPI.Right(TextObj.Layer, 2) <> "文字" Then
+                If TextObj.StyleName <> "dorrezo_宋体" Or VBAPI.Left(TextObj.Layer, 7) <> "syvarix" Or VBAPI.Right(TextObj.Layer, 2) <> "文字" Then
                 ElseIf InStr(Text1, "平方米") > 0 Then
                     Sset.RemoveItems(i)
                 ElseIf InStr(TextObj.Layer, "面积") = 0 Then
@@ -97,8 +97,8 @@ Public Class Form6修改与数据处理
             TextObj.TextAlignmentPoint = InsertPtArray
             TextObj.Color = ACAD_COLOR.acWhite
             TextObj.StyleName = "dorrezo_宋体"
-            Layerobj = Thisdrawing.Layers.Add("小锤蓝图-汇总图层")
-            TextObj.Layer = "小锤蓝图-汇总图层"
+            Layerobj = Thisdrawing.Layers.Add("syvarix-汇总图层")
+            TextObj.Layer = "syvarix-汇总图层"
         Loop
 ErrorFlag:
     End Sub
@@ -139,7 +139,7 @@ ErrorFlag:
             For i = 0 To Sset.Count - 1
                 TextObj = Sset.Item(i)
                 Text1 = TextObj.TextString
-                If TextObj.StyleName <> TextStyle Or VBAPI.Left(TextObj.Layer, 4) <> "小锤蓝图" Or VBAPI.Right(TextObj.Layer, 2) <> "文字" Then
+                If TextObj.StyleName <> TextStyle Or VBAPI.Left(TextObj.Layer, 7) <> "syvarix" Or VBAPI.Right(TextObj.Layer, 2) <> "文字" Then
                     Sset.RemoveItems(i)
                 ElseIf InStr(Text1, "平方米") > 0 Then
                     Sset.RemoveItems(i)
@@ -181,7 +181,7 @@ ErrorFlag:
                 Arry2(i) = QianZhui & Format(MidNum, "0.000") & "平方米"
                 DoEvents()
             Next
-            LayerNm1 = "小锤蓝图-分类分类汇总"
+            LayerNm1 = "syvarix-分类分类汇总"
             Thisdrawing.Layers.Add(LayerNm1)
             InsertPtArray(0) = InsertPt(0)
             InsertPtArray(1) = InsertPt(1)
@@ -273,7 +273,7 @@ ErrorFlag:
         For i = 0 To Sset.Count - 1
             TextObj = Sset.Item(i)
             Text1 = TextObj.TextString
-            If TextObj.StyleName <> "dorrezo_宋体" Or VBAPI.Left(TextObj.Layer, 4) <> "小锤蓝图" Then
+            If TextObj.StyleName <> "dorrezo_宋体" Or VBAPI.Left(TextObj.Layer, 7) <> "syvarix" Then
                 Sset.RemoveItems(i)
             ElseIf InStr(Text1, "平方米") > 0 Or InStr(Text1, "立方米") > 0 Then
                 Sset.RemoveItems(i)
@@ -331,7 +331,7 @@ ErrorFlag:
             For i = 0 To Sset.Count - 1
                 TextObj = Sset.Item(i)
                 Text1 = TextObj.TextString
-                If TextObj.StyleName <> "dorrezo_宋体" Or VBAPI.Left(TextObj.Layer, 4) <> "小锤蓝图" Then
+                If TextObj.StyleName <> "dorrezo_宋体" Or VBAPI.Left(TextObj.Layer, 7) <> "syvarix" Then
                     Sset.RemoveItems(i)
                 ElseIf VBAPI.Right(Text1, 3) <> "平方米" Then
                     Sset.RemoveItems(i)
@@ -360,8 +360,8 @@ ErrorFlag:
             TextObj.TextAlignmentPoint = InsertPtArray
             TextObj.Color = ACAD_COLOR.acWhite
             TextObj.StyleName = "dorrezo_宋体"
-            Layerobj = Thisdrawing.Layers.Add("小锤蓝图-平方米汇总")
-            TextObj.Layer = "小锤蓝图-平方米汇总"
+            Layerobj = Thisdrawing.Layers.Add("syvarix-平方米汇总")
+            TextObj.Layer = "syvarix-平方米汇总"
         Loop
 ErrorFlag:
     End Sub
@@ -420,7 +420,7 @@ ErrorFlag:
         For i = 0 To Sset.Count - 1
             TextObj = Sset.Item(i)
             Text1 = TextObj.TextString
-            If TextObj.StyleName <> TextStyle Or VBAPI.Left(TextObj.Layer, 4) <> "小锤蓝图" Or VBAPI.Right(TextObj.Layer, 2) <> "文字" Then
+            If TextObj.StyleName <> TextStyle Or VBAPI.Left(TextObj.Layer, 7) <> "syvarix" Or VBAPI.Right(TextObj.Layer, 2) <> "文字" Then
                 Sset.RemoveItems(i)
             ElseIf InStr(Text1, "平方米") > 0 Or InStr(Text1, "立方米") > 0 Then
                 Sset.RemoveItems(i)

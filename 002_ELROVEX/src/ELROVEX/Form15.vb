@@ -50,7 +50,7 @@ Public Class Form15砼修改与数据处理
             TextObj = Sset.Item(n)
             Per1 = TextObj.TextString
             '筛选
-            If TextObj.StyleName <> "dorrezo_宋体" Or VBAPI.Left(TextObj.Layer, 4) <> "syvarix" Or VBAPI.Right(TextObj.Layer, 2) <> "文字" Then
+            If TextObj.StyleName <> "dorrezo_宋体" Or VBAPI.Left(TextObj.Layer, 7) <> "syvarix" Or VBAPI.Right(TextObj.Layer, 2) <> "文字" Then
                 Sset.RemoveItems(n)
             ElseIf InStr(Per1, "平方米") > 0 Or InStr(Per1, "立方米") > 0 Then
                 Sset.RemoveItems(n)
@@ -135,7 +135,7 @@ Public Class Form15砼修改与数据处理
             TextObj = Sset.Item(n)
             Per1 = TextObj.TextString
             '筛选
-            If TextObj.StyleName <> TextStyle Or VBAPI.Left(TextObj.Layer, 4) <> "syvarix" Or VBAPI.Right(TextObj.Layer, 2) <> "文字" Then
+            If TextObj.StyleName <> TextStyle Or VBAPI.Left(TextObj.Layer, 7) <> "syvarix" Or VBAPI.Right(TextObj.Layer, 2) <> "文字" Then
                 Sset.RemoveItems(n)
             ElseIf InStr(Per1, "平方米") > 0 Or InStr(Per1, "立方米") > 0 Then
                 Sset.RemoveItems(n)
@@ -269,7 +269,7 @@ Public Class Form15砼修改与数据处理
             TextObj = Sset.Item(n)
             Per1 = TextObj.TextString
             '筛选
-            If TextObj.StyleName <> "dorrezo_宋体" Or VBAPI.Left(TextObj.Layer, 4) <> "syvarix" Then Sset.RemoveItems(n) : GoTo MyNext
+            If TextObj.StyleName <> "dorrezo_宋体" Or VBAPI.Left(TextObj.Layer, 7) <> "syvarix" Then Sset.RemoveItems(n) : GoTo MyNext
             If VBAPI.Right(Per1, 3) <> "立方米" Then
                 Sset.RemoveItems(n)
             Else
@@ -348,7 +348,7 @@ MyNext:
         For n = 0 To Sset.Count - 1
             TextObj = Sset.Item(n)
             Per1 = TextObj.TextString
-            If TextObj.StyleName <> "dorrezo_宋体" Or VBAPI.Left(TextObj.Layer, 4) <> "syvarix" Then Sset.RemoveItems(n) : GoTo MyNext
+            If TextObj.StyleName <> "dorrezo_宋体" Or VBAPI.Left(TextObj.Layer, 7) <> "syvarix" Then Sset.RemoveItems(n) : GoTo MyNext
             If InStr(Per1, "平方米") > 0 Or InStr(Per1, "立方米") > 0 Then Sset.RemoveItems(n) : GoTo MyNext
             ' Reset per note so a note with no value, or one that will not convert, contributes 0
             ' to the total.
@@ -407,7 +407,7 @@ MyNext:
             TextObj = Sset.Item(n)
             Per1 = TextObj.TextString
             '筛选
-            If TextObj.StyleName <> TextStyle Or VBAPI.Left(TextObj.Layer, 4) <> "syvarix" Or VBAPI.Right(TextObj.Layer, 2) <> "文字" Then
+            If TextObj.StyleName <> TextStyle Or VBAPI.Left(TextObj.Layer, 7) <> "syvarix" Or VBAPI.Right(TextObj.Layer, 2) <> "文字" Then
                 Sset.RemoveItems(n)
             ElseIf InStr(Per1, "平方米") > 0 Or InStr(Per1, "立方米") > 0 Then
                 Sset.RemoveItems(n)

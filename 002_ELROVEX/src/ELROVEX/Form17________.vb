@@ -26,19 +26,19 @@ Public Class Form17扣门窗洞面积计算
     ''' <summary>
     ''' Must match the style name created in Load, or StyleName refers to a missing style.
     ''' </summary>
-    Dim TxStyle As String = "xclt_宋体"
+    Dim TxStyle As String = "dorrezo_宋体"
 
 
     Private Sub Form17扣门窗洞面积计算_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         If AcadHwnd = 0 Then GetAcadApp()                                    '获取AutoCAD句柄
         SetParent(Me.Handle.ToInt32, AcadHwnd)                               '悬浮窗口(设置本窗体的父窗口为AutoCAD)
-        Cjwzys("xclt_宋体", "宋体", 1, 0)                                   '创建宋体样式
+        Cjwzys("dorrezo_宋体", "宋体", 1, 0)                                   '创建宋体样式
         Cjwzys("xclt_GBCBIG", "tssdeng.shx GBCBIG.SHX", 1, 0)               '创建GBCBIG样式
 
         ''指定初始默认图层
-        Layerobj = Thisdrawing.Layers.Add("小锤蓝图-墙面积-文字")
+        Layerobj = Thisdrawing.Layers.Add("syvarix-墙面积-文字")
         ' Must equal the layer name added above; DrwText assigns this name to each text.
-        LayerNm_Text = "小锤蓝图-墙面积-文字"
+        LayerNm_Text = "syvarix-墙面积-文字"
     End Sub
 
     ''' <summary>

@@ -19,7 +19,7 @@ Public Class Form2板计算
   ''' </summary>
   ''' <param name="CommandName"></param>
   ''' <remarks></remarks>
-  Private Sub acadDoc_beginCommand(ByVal CommandName As String)
+  Private Sub acadDoc_beginCommand(ByVal CommandName As String) Handles acadDoc.BeginCommand
     '有些命令是不受工具箱命令影响的，所以我这里不进行判断了
     TextBox1.Text = CommandName & "开始执行"
     ' Every command start clears the stop flag. The flag is set again only when MyCadCommand is
@@ -31,7 +31,7 @@ Public Class Form2板计算
     MyCadCommand = ""
   End Sub
 
-  Private Sub acadDoc_endCommand(ByVal CommandName As String)
+  Private Sub acadDoc_endCommand(ByVal CommandName As String) Handles acadDoc.EndCommand
     Dim EndTheDrawing As Boolean = False
     If MyStop1 = True Then
       Exit Sub
@@ -63,7 +63,7 @@ Public Class Form2板计算
     End If
   End Sub
 
-  Private Sub acaddoc_BeginLisp(ByVal FirstLine As String)
+  Private Sub acaddoc_BeginLisp(ByVal FirstLine As String) Handles acadDoc.BeginLisp
     TextBox1.Text = "LISP命令：" & FirstLine
   End Sub
 
@@ -198,7 +198,7 @@ EndTheForm:
     DataValues(0) = "insert"
     ' Group code 8 filters by layer, so only blocks on this layer are selected.
     GroupCodes(1) = 8
-    DataValues(1) = "syvarix-斜屋面高程-块"
+    DataValues(1) = "小锤蓝图-斜屋面高程-块"
     Sset.SelectOnScreen(GroupCodes, DataValues)
 
     ' Each block contributes x, y and z, so the upper bound is three times the count minus one.

@@ -17,17 +17,17 @@ Public Class Form4墙计算
 
         QianZhui = ComboBox1.Text
 
-        Layerobj = Thisdrawing.Layers.Add("小锤蓝图-墙面积-线")
-        Layerobj = Thisdrawing.Layers.Add("小锤蓝图-墙面积-文字")
+        Layerobj = Thisdrawing.Layers.Add("syvarix-墙面积-线")
+        Layerobj = Thisdrawing.Layers.Add("syvarix-墙面积-文字")
 
-        LayerNm_Line = "小锤蓝图-墙面积-线"
-        LayerNm_Text = "小锤蓝图-墙面积-文字"
+        LayerNm_Line = "syvarix-墙面积-线"
+        LayerNm_Text = "syvarix-墙面积-文字"
 
         TextHeight = Trim(ComboBox3.Text)
 
 
         Thisdrawing = AcadApp.ActiveDocument
-        Cjwzys("xclt_宋体", "宋体", 1, 0)
+        Cjwzys("dorrezo_宋体", "宋体", 1, 0)
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
@@ -86,7 +86,7 @@ LA:     Thisdrawing.Utility.GetEntity(ReturnObj, basePnt, "选择多段线")
         TextObj.Alignment = AutoCAD.AcAlignment.acAlignmentCenter
         TextObj.TextAlignmentPoint = Pnt2
         TextObj.Layer = LayerNm_Text
-        TextObj.StyleName = "xclt_宋体"
+        TextObj.StyleName = "dorrezo_宋体"
 
         ' The text is created first so the measured entity can take its colour.
         ReturnObj.Color = TextObj.Color
@@ -124,7 +124,7 @@ L0:
                 Call QiangJisuan()
                 TextObj1 = LineText(Lineobj1, TextStr)
                 TextObj1.Layer = LayerNm_Text
-                TextObj1.StyleName = "xclt_宋体"
+                TextObj1.StyleName = "dorrezo_宋体"
                 Lineobj1.Color = TextObj1.Color
 
 
@@ -137,7 +137,7 @@ L0:
                 TextObj1 = CirText(Cirobj, TextStr)
 
                 TextObj1.Layer = LayerNm_Text
-                TextObj1.StyleName = "xclt_宋体"
+                TextObj1.StyleName = "dorrezo_宋体"
 
                 Cirobj.Color = TextObj1.Color
             ElseIf Entobj.ObjectName = "AcDbArc" Then
@@ -149,7 +149,7 @@ L0:
                 TextObj1 = ArcText(ArcObj, TextStr)
 
                 TextObj1.Layer = LayerNm_Text
-                TextObj1.StyleName = "xclt_宋体"
+                TextObj1.StyleName = "dorrezo_宋体"
                 ArcObj.Color = TextObj1.Color
             End If
             ' This keeps the form responsive while a large selection is labelled.
@@ -231,7 +231,7 @@ LA:
         TextObj = Thisdrawing.ModelSpace.AddText(TextStr, Pnt1, TextHeight)
 
         TextObj.Layer = LayerNm_Text
-        TextObj.StyleName = "xclt_宋体"
+        TextObj.StyleName = "dorrezo_宋体"
         GoTo LA
 L0:
         Err.Clear()
@@ -288,7 +288,7 @@ L10:
         Next
 
         PL3dLine = Thisdrawing.ModelSpace.Add3DPoly(Pnts)
-        PL3dLine.Layer = "小锤蓝图-墙面积-线"
+        PL3dLine.Layer = "syvarix-墙面积-线"
 
         ' nn is 3 per point, so the polyline is closed only when it has at least three vertices.
         If nn >= 9 Then PL3dLine.Closed = True
@@ -337,7 +337,7 @@ LA:     Thisdrawing.Utility.GetEntity(ReturnObj, basePnt, "三维多段线")
         TextObj.Alignment = AutoCAD.AcAlignment.acAlignmentCenter
         TextObj.TextAlignmentPoint = Pnt2
         TextObj.Layer = LayerNm_Text
-        TextObj.StyleName = "xclt_宋体"
+        TextObj.StyleName = "dorrezo_宋体"
 
         ReturnObj.Color = TextObj.Color
         ReturnObj.Layer = LayerNm_Line

@@ -17,13 +17,13 @@ Public Class Form5节点
         ComboBox_AddItem(ComboBox1)
         QianZhui = ComboBox1.Text
 
-        Layerobj = Thisdrawing.Layers.Add("小锤蓝图-节点面积-线")
-        Layerobj = Thisdrawing.Layers.Add("小锤蓝图-节点面积-文字")
-        LayerNm_Line = "小锤蓝图-节点面积-线"
-        LayerNm_Text = "小锤蓝图-节点面积-文字"
+        Layerobj = Thisdrawing.Layers.Add("syvarix-节点面积-线")
+        Layerobj = Thisdrawing.Layers.Add("syvarix-节点面积-文字")
+        LayerNm_Line = "syvarix-节点面积-线"
+        LayerNm_Text = "syvarix-节点面积-文字"
         TextHeight = CDbl(Trim(ComboBox1.Text))
         Thisdrawing = AcadApp.ActiveDocument
-        Cjwzys("xclt_宋体", "宋体", 1, 0)
+        Cjwzys("dorrezo_宋体", "宋体", 1, 0)
     End Sub
 
     '连续线段分解--------------------------------------------------
@@ -217,7 +217,7 @@ Public Class Form5节点
             TextObj.Layer = LayerNm_Text
             ' Boxes are numbered from 1 and the arrays from 0, hence I - 1.
             TextObj.color = Ary_ColorNo(I - 1)
-            TextObj.StyleName = "xclt_宋体"
+            TextObj.StyleName = "dorrezo_宋体"
             ' Each line steps down by 1.5 text heights. With a height of 100, the rows sit 150
             ' apart.
             Y = Y - 1.5 * TextHeight
@@ -226,7 +226,7 @@ Public Class Form5节点
         TextStr = "节点合计:" & SumArea
         TextPoint(0) = X : TextPoint(1) = Y
         TextObj = Thisdrawing.ModelSpace.AddText(TextStr, TextPoint, TextHeight)
-        TextObj.StyleName = "xclt_宋体"
+        TextObj.StyleName = "dorrezo_宋体"
         TextObj.color = AutoCAD.ACAD_COLOR.acWhite
         TextObj.Layer = LayerNm_Text
 

@@ -165,6 +165,8 @@ Module Module1
     ''' </summary>
     Public Sub LayerLock_Select()
         On Error Resume Next
+        Thisdrawing = AcadApp.ActiveDocument
+        Thisdrawing1 = Thisdrawing
         Dim j As Long = 0
         Dim i As Long = 0
         Cjxzj()
@@ -1350,7 +1352,7 @@ BigLoop:
         j = -1
         For i = 0 To Sset.Count - 1   '循环选择集
             Entityp = Sset.Item(i)
-            If VB.Left(Entityp.Layer, 4) = "syvarix" Then
+            If VB.Left(Entityp.Layer, 7) = "syvarix" Then
                 j = j + 1
                 ReDim Preserve objs(j)      '更新存储第i个实体
                 objs(j) = Sset.Item(i)      '把第i个实体放在 objs(j)数组中
@@ -1439,7 +1441,7 @@ BigLoop:
         Dim TmpStr As String = ""
 
         On Error Resume Next
-        If VB.Left(BlockRefObj.Name, 4) <> "DORREZO" And Len(BlockRefObj.Name) <> Len("DORREZO202208222243195") Then
+        If VB.Left(BlockRefObj.Name, 7) <> "DORREZO" And Len(BlockRefObj.Name) <> Len("DORREZO202208222243195") Then
             Exit Function
         End If
 
@@ -1454,7 +1456,7 @@ BigLoop:
             If Entobj.ObjectName = "AcDbText" Then
                 TextObj = Entobj
                 TextStr = TextObj.TextString
-                If TextObj.StyleName <> "dorrezo_宋体" Or VB.Left(TextObj.Layer, 4) <> "syvarix" Then GoTo Loop1 '文字样式不是小锤工具的文字样式，，跳过
+                If TextObj.StyleName <> "dorrezo_宋体" Or VB.Left(TextObj.Layer, 7) <> "syvarix" Then GoTo Loop1 '文字样式不是小锤工具的文字样式，，跳过
                 If InStr(TextStr, "平方米") > 0 Or InStr(TextStr, "立方米") > 0 Then GoTo Loop1
 
                 ' The value is taken after "=" if present, otherwise after ":". "板:1.6" gives 1.6
@@ -1519,7 +1521,7 @@ Loop1:
         LineTxtVal = 0
         MyLineTextStr = ""
         TextStr = TextObj.TextString
-        If TextObj.StyleName <> "dorrezo_宋体" Or VB.Left(TextObj.Layer, 4) <> "syvarix" Then Exit Function
+        If TextObj.StyleName <> "dorrezo_宋体" Or VB.Left(TextObj.Layer, 7) <> "syvarix" Then Exit Function
         If InStr(TextStr, "平方米") > 0 Or InStr(TextStr, "立方米") > 0 Then Exit Function
 
         If InStr(TextStr, "=") > 0 Then

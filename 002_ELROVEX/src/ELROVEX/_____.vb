@@ -27,7 +27,7 @@ Public Class Form3梁计算
 
     ''' <summary>
     ''' Shared setup for every command: refreshes the combo lists, makes sure the line and text
-    ''' layers exist, reads the text height from ComboBox5 and registers the "xclt_宋体" text style
+    ''' layers exist, reads the text height from ComboBox5 and registers the "dorrezo_宋体" text style
     ''' used by all annotations.
     ''' </summary>
     Sub MySettings()
@@ -44,7 +44,7 @@ Public Class Form3梁计算
         TextHeight = Trim(ComboBox5.Text)
         Thisdrawing = AcadApp.ActiveDocument
         '增加文字样式
-        Call Cjwzys("xclt_宋体", "宋体", 1, 0)
+        Call Cjwzys("dorrezo_宋体", "宋体", 1, 0)
     End Sub
 
     ''' <summary>
@@ -83,7 +83,7 @@ Public Class Form3梁计算
             TextObj.TextAlignmentPoint = Vpnt
             TextObj.Height = TextHeight
             TextObj.Layer = LayerNm_Text
-            TextObj.StyleName = "xclt_宋体"
+            TextObj.StyleName = "dorrezo_宋体"
 
         End While
 
@@ -205,7 +205,7 @@ L0:
             TextObj.Alignment = AutoCAD.AcAlignment.acAlignmentCenter
             TextObj.TextAlignmentPoint = PnText
             TextObj.Height = TextHeight
-            TextObj.StyleName = "xclt_宋体"
+            TextObj.StyleName = "dorrezo_宋体"
             TextObj.Layer = LayerNm_Text
             ReturnObj.Layer = LayerNm_Line
             ReturnObj.color = TextObj.color
@@ -262,7 +262,7 @@ L0:     Exit Sub
             TextObj.Alignment = AutoCAD.AcAlignment.acAlignmentCenter
             TextObj.TextAlignmentPoint = PnText
             TextObj.Height = TextHeight
-            TextObj.StyleName = "xclt_宋体"
+            TextObj.StyleName = "dorrezo_宋体"
             TextObj.Layer = LayerNm_Text
             ReturnObj.Layer = LayerNm_Line
             ReturnObj.color = TextObj.color
@@ -323,7 +323,7 @@ L0:     Exit Sub
             TextObj.TextAlignmentPoint = TextPoint
             TextObj.Height = TextHeight
             TextObj.Layer = LayerNm_Text
-            TextObj.StyleName = "xclt_宋体"
+            TextObj.StyleName = "dorrezo_宋体"
             TextObj.color = AutoCAD.ACAD_COLOR.acWhite
 
             TextPoint(0) = B(0)
@@ -333,7 +333,7 @@ L0:     Exit Sub
             TextObj.TextAlignmentPoint = TextPoint
             TextObj.Height = TextHeight
             TextObj.Layer = LayerNm_Text
-            TextObj.StyleName = "xclt_宋体"
+            TextObj.StyleName = "dorrezo_宋体"
             TextObj.color = AutoCAD.ACAD_COLOR.acWhite
 
         End While
@@ -363,7 +363,7 @@ L0:
         ' elevation layer.
         Dim sFilter(1) As Short, oFilterData(1)
         sFilter(0) = 0 : oFilterData(0) = "insert"
-        sFilter(1) = 8 : oFilterData(1) = "syvarix-斜屋面高程-块"
+        sFilter(1) = 8 : oFilterData(1) = "小锤蓝图-斜屋面高程-块"
 
         While 1
             Sset.Clear()
@@ -581,7 +581,7 @@ L1:
                 TextObj = ArcText(ArcObj, TextStr)
                 ArcObj.Layer = "syvarix-梁面积-线"
                 TextObj.Layer = "syvarix-梁面积-文字"
-                TextObj.StyleName = "xclt_宋体"
+                TextObj.StyleName = "dorrezo_宋体"
                 TextObj.Height = TextHeight
 
             End If
