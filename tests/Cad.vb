@@ -28,6 +28,13 @@ Public Module Cad
     End Sub
 
     ''' <summary>
+    ''' Clicks the control as the user would: its Click handlers run.
+    ''' </summary>
+    Public Sub Click(control As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(control, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
     ''' The texts in model space, in drawing order.
     ''' </summary>
     Public Function Texts() As List(Of AutoCAD.AcadText)
