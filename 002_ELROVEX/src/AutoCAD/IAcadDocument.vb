@@ -2,13 +2,12 @@ Imports System.Runtime.InteropServices
 
 Namespace AutoCAD
 ''' <summary>
-''' This embedded (TypeIdentifier) copy of the document interface binds only while its Guid equals
+''' This copy of the document interface binds only while its Guid equals
 ''' the automation library's interface ID. It extends IAcadDatabase, so database members apply to a
 ''' document too.
 ''' </summary>
 <ComImport()> _
 <Guid("849850B8-84BA-44A4-ADF5-C7FE74F111FC")> _
-<TypeIdentifier()> _
 Public Interface IAcadDocument
     Inherits IAcadDatabase
     ''' <summary>

@@ -3,7 +3,7 @@ Imports System.Runtime.InteropServices
 
 Namespace AutoCAD
 ''' <summary>
-''' The Guid must match the library's interface ID for this embedded type to bind. Every point
+''' The Guid must match the library's interface ID for this type to bind. Every point
 ''' argument travels as a VARIANT (MarshalAs Struct) and should be a Double array. AddLine takes {x,
 ''' y, z} for each end. AddPolyline and Add3DPoly take three values per vertex and
 ''' AddLightWeightPolyline takes two, so a triangle is nine or six Doubles. AddArc angles, like the
@@ -12,7 +12,6 @@ Namespace AutoCAD
 <ComImport()> _
 <Guid("3816ECCF-7721-442A-A47A-D951C781B0A9")> _
 <DefaultMember("Item")> _
-<TypeIdentifier()> _
 Public Interface IAcadModelSpace
     Inherits IAcadBlock
 

@@ -11,7 +11,6 @@ Namespace AutoCAD
 <ComImport()> _
 <DefaultMember("Item")> _
 <Guid("489F6D49-0903-4EED-87EB-D1A7284539D5")> _
-<TypeIdentifier()> _
 Public Interface IAcadSelectionSet
     Inherits IEnumerable
 

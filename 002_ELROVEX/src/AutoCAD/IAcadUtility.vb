@@ -10,7 +10,6 @@ Namespace AutoCAD
 ''' </summary>
 <ComImport()> _
 <Guid("9F8DEF7D-3BC0-475D-8FEF-CE8765B253A0")> _
-<TypeIdentifier()> _
 Public Interface IAcadUtility
     ''' <summary>
     ''' 设置要在下一个输入请求中处理的数据的类型
