@@ -28,11 +28,28 @@ Public Module Cad
     End Sub
 
     ''' <summary>
-    ''' Clicks the control as the user would: its Click handlers run.
+    ''' Clicks the control as the user would: its Click handlers run (a link label: its first link is
+    ''' clicked). Each message box the click shows is closed; returns how many there were.
     ''' </summary>
-    Public Sub Click(control As Control)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(control, {EventArgs.Empty})
-    End Sub
+    Public Function Click(control As Control) As Integer
+        Dim boxes As Integer
+        Dim closer As New Timer With {.Interval = 100}
+        AddHandler closer.Tick, Sub()
+                                    For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList()
+                                        box.Close()
+                                        boxes += 1
+                                    Next
+                                End Sub
+        closer.Start()
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        If TypeOf control Is LinkLabel Then
+            GetType(LinkLabel).GetMethod("OnLinkClicked", flags).Invoke(control, {New LinkLabelLinkClickedEventArgs(CType(control, LinkLabel).Links(0))})
+        Else
+            GetType(Control).GetMethod("OnClick", flags).Invoke(control, {EventArgs.Empty})
+        End If
+        closer.Dispose()
+        Return boxes
+    End Function
 
     ''' <summary>
     ''' The texts in model space, in drawing order.

@@ -82,7 +82,7 @@ Public Class Form12梁砼计算
         Dim Pt1
         Dim Pt2
         Dim Vertices(0 To 3) As Double
-        On Error GoTo 000
+        On Error GoTo L000
         Call ForceForegroundWindow(AcadHwnd)
         Thisdrawing = AcadApp.ActiveDocument
         '获取梁标注数据
@@ -90,7 +90,7 @@ Public Class Form12梁砼计算
         '设置公用设置
         Call MySettings()
         ' The loop has no exit test. It ends only when GetPoint raises an error, such as when the
-        ' user cancels, and control jumps to 000.
+        ' user cancels, and control jumps to L000.
         Do
             '输入第一点
             Pt1 = Thisdrawing.Utility.GetPoint(, "指定第1点")
@@ -111,7 +111,7 @@ Public Class Form12梁砼计算
             Call PLineText(PLineObj, TextStr)
         Loop
 
-000:
+L000:
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
@@ -127,7 +127,7 @@ Public Class Form12梁砼计算
         Call ForceForegroundWindow(AcadHwnd)
         Thisdrawing = AcadApp.ActiveDocument
         Err.Clear()
-        On Error GoTo 000
+        On Error GoTo L000
         '获取当前实物数
         EntCount1 = Thisdrawing.ModelSpace.Count
         Pt1 = Thisdrawing.Utility.GetPoint(, "指定起点")
@@ -156,7 +156,7 @@ Public Class Form12梁砼计算
             i = i + 1
             DoEvents()
         Loop
-000:
+L000:
         Err.Clear()
 
         On Error GoTo 111

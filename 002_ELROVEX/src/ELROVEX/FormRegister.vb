@@ -48,7 +48,7 @@ Public Class FormRegister
         Dic.Add("mobile", smobile)
         Dic.Add("event", "register")
         JsonPara = LitJson.JsonMapper.ToJson(Dic)
-        Dim shtml = httpPost("https://www.regservice.example/api/sms/sendSms", JsonPara)
+        Dim shtml = httpPost(GetSetting("XiaoChuiCAD", "服务器", "Url", "https://www.regservice.example/") & "api/sms/sendSms", JsonPara)
         Me.TextBox1.Text = shtml
         ' Any match position other than 0 counts as True. Later checks overwrite earlier ones, and
         ' a reply with none of these phrases leaves the old message in place.
@@ -75,7 +75,7 @@ Public Class FormRegister
         Dic.Add("cfpassword", scfpassword)
         Dic.Add("captcha", scaptcha)
         JsonPara = LitJson.JsonMapper.ToJson(Dic)
-        Dim shtml = httpPost("https://www.regservice.example/index/user/registerByUser", JsonPara)
+        Dim shtml = httpPost(GetSetting("XiaoChuiCAD", "服务器", "Url", "https://www.regservice.example/") & "index/user/registerByUser", JsonPara)
         Me.TextBox1.Text = shtml
         ' InStr gives the 1-based position of the match, or 0 if none, so "> 1" accepts only a
         ' match that starts after the first character of the reply.
@@ -89,8 +89,8 @@ Public Class FormRegister
         ' replaces it. Only name and phone are stored, never the password.
         If InStr(shtml, "成功") > 1 Then
             Me.LabMsg1.Text = "尊敬用户您已注册成功!"
-            SaveSetting("SelveRaCAD", "会员", "Name", susername)
-            SaveSetting("SelveRaCAD", "会员", "TelNo", smobile)
+            SaveSetting("XiaoChuiCAD", "会员", "Name", susername)
+            SaveSetting("XiaoChuiCAD", "会员", "TelNo", smobile)
         End If
     End Sub
 

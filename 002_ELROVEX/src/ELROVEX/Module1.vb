@@ -965,6 +965,7 @@ Loop1:
         Dim ClosedPLine As Boolean
         Dim i, j, k As Long
         On Error Resume Next
+        Thisdrawing.Layers.Add(plinelayer)
         Sset.SelectOnScreen(FilterType, FilterData)
         For j = 0 To Sset.Count - 1
             PLineObj = Sset(j)

@@ -58,11 +58,24 @@ Module Module_WebReg
         Dim responseReader As StreamReader = New StreamReader(responseStream)
 
         result = responseReader.ReadToEnd()
+        ' Frees the connection: Mono keeps it (two per server) until the response is closed.
+        response.Close()
 
 
         Return Regex.Unescape(result)
 
     End Function
+
+    ''' <summary>
+    ''' 把网址交给桌面的浏览器。Mono 在 Windows 以外直接打开网址会失败，故交给 xdg-open。
+    ''' </summary>
+    Public Sub OpenUrl(ByVal Url As String)
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then
+            Process.Start(Url)
+        Else
+            Process.Start("xdg-open", Url)
+        End If
+    End Sub
 
     Public Function GetCpuid() As String
         ' Where the system has no management service the id stays empty.
