@@ -59,6 +59,7 @@ Public Class Form5节点
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim N As Short
         Dim i As Long
+        MySettings()
         ForceForegroundWindow(AcadHwnd)
         Cjxzj()
         Sset.SelectOnScreen()
