@@ -332,9 +332,7 @@ ErrorFlag:
                 TextObj = Sset.Item(i)
                 Text1 = TextObj.TextString
                 If TextObj.StyleName <> "dorrezo_宋体" Or VBAPI.Left(TextObj.Layer, 7) <> "syvarix" Then
-                    Sset.RemoveItems(i)
                 ElseIf VBAPI.Right(Text1, 3) <> "平方米" Then
-                    Sset.RemoveItems(i)
                 Else
                     ' Only totals ending in 平方米 are taken. The unit is cut off and the number
                     ' after ":" is added, e.g. "合计:12.346平方米" gives 12.346.
