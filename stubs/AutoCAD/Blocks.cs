@@ -33,7 +33,7 @@ namespace AcadStub
             return e;
         }
 
-        public virtual AcadLine AddLine(object StartPoint, object EndPoint)
+        public AcadLine AddLine(object StartPoint, object EndPoint)
         {
             var line = New<Line>();
             line.P1 = Geo.Pt(StartPoint);
@@ -41,7 +41,7 @@ namespace AcadStub
             return Append(line);
         }
 
-        public virtual AcadCircle AddCircle(object Center, double Radius)
+        public AcadCircle AddCircle(object Center, double Radius)
         {
             var circle = New<Circle>();
             circle.C = Geo.Pt(Center);
@@ -49,7 +49,7 @@ namespace AcadStub
             return Append(circle);
         }
 
-        public virtual object AddAttribute(double Height, AcAttributeMode Mode, string Prompt, object InsertionPoint, string Tag, string Value)
+        public object AddAttribute(double Height, AcAttributeMode Mode, string Prompt, object InsertionPoint, string Tag, string Value)
         {
             var a = New<AttributeDefinition>();
             a.H = Height;
@@ -63,18 +63,18 @@ namespace AcadStub
 
     public class ModelSpace : Block, AcadModelSpace
     {
-        public virtual AcadEntity Item(object Index)
+        public AcadEntity Item(object Index)
         {
             int i = Convert.ToInt32(Index);
             if (i < 0 || i >= Items.Count) throw Err.Invalid();
             return Items[i];
         }
 
-        public virtual int Count => Items.Count;
+        public int Count => Items.Count;
 
-        public virtual Acad3DPolyline Add3DPoly(object PointsArray) => AddPoly(New<Polyline3D>(), PointsArray);
-        public virtual AcadLWPolyline AddLightWeightPolyline(object VerticesList) => AddPoly(New<LWPolyline>(), VerticesList);
-        public virtual AcadPolyline AddPolyline(object VerticesList) => AddPoly(New<Polyline>(), VerticesList);
+        public Acad3DPolyline Add3DPoly(object PointsArray) => AddPoly(New<Polyline3D>(), PointsArray);
+        public AcadLWPolyline AddLightWeightPolyline(object VerticesList) => AddPoly(New<LWPolyline>(), VerticesList);
+        public AcadPolyline AddPolyline(object VerticesList) => AddPoly(New<Polyline>(), VerticesList);
 
         T AddPoly<T>(T poly, object coordinates) where T : Poly
         {
@@ -82,7 +82,7 @@ namespace AcadStub
             return Append(poly);
         }
 
-        public virtual AcadArc AddArc(object Center, double Radius, double StartAngle, double EndAngle)
+        public AcadArc AddArc(object Center, double Radius, double StartAngle, double EndAngle)
         {
             var arc = New<Arc>();
             arc.C = Geo.Pt(Center);
@@ -92,7 +92,7 @@ namespace AcadStub
             return Append(arc);
         }
 
-        public virtual AcadText AddText(string TextString, object InsertionPoint, double Height)
+        public AcadText AddText(string TextString, object InsertionPoint, double Height)
         {
             var text = New<Text>();
             text.Str = TextString ?? "";
@@ -102,7 +102,7 @@ namespace AcadStub
         }
 
         /// <summary>An unknown block name fails. Scale and rotation are not kept (the program inserts at 1, 1, 1, 0).</summary>
-        public virtual AcadBlockReference InsertBlock(object InsertionPoint, string Name, double Xscale, double Yscale, double Zscale, double Rotation, object Password = null)
+        public AcadBlockReference InsertBlock(object InsertionPoint, string Name, double Xscale, double Yscale, double Zscale, double Rotation, object Password = null)
         {
             var def = Doc.BlockTable.Find(Name) ?? throw new COMException("File not found: " + Name);
             var r = New<BlockReference>();
@@ -114,7 +114,7 @@ namespace AcadStub
         }
 
         /// <summary>The program draws no hatches.</summary>
-        public virtual AcadHatch AddHatch(int PatternType, string PatternName, bool Associativity, object HatchObjectType = null) =>
+        public AcadHatch AddHatch(int PatternType, string PatternName, bool Associativity, object HatchObjectType = null) =>
             throw new NotSupportedException("AddHatch");
     }
 

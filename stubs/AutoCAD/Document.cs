@@ -49,19 +49,19 @@ namespace AcadStub
             Space.Items.Where(e => pass(e) && LayerTable.Find(e.LayerName).LayerOn)
                 .OrderBy(e => e.Distance(p[0], p[1])).FirstOrDefault();
 
-        public virtual AcadModelSpace ModelSpace => Space;
-        public virtual AcadBlocks Blocks => BlockTable;
-        public virtual AcadLayers Layers => LayerTable;
-        public virtual AcadTextStyles TextStyles => StyleTable;
-        public virtual AcadLayer ActiveLayer { get => CurrentLayer; set => CurrentLayer = (Layer)value; }
-        public virtual AcadTextStyle ActiveTextStyle { get => CurrentStyle; set => CurrentStyle = (TextStyle)value; }
-        public virtual AcadSelectionSets SelectionSets => Sets;
-        public virtual AcadUtility Utility => Util;
-        public virtual long HWND => 0x20020;
-        public virtual IAcadApplication Application => App;
+        public AcadModelSpace ModelSpace => Space;
+        public AcadBlocks Blocks => BlockTable;
+        public AcadLayers Layers => LayerTable;
+        public AcadTextStyles TextStyles => StyleTable;
+        public AcadLayer ActiveLayer { get => CurrentLayer; set => CurrentLayer = (Layer)value; }
+        public AcadTextStyle ActiveTextStyle { get => CurrentStyle; set => CurrentStyle = (TextStyle)value; }
+        public AcadSelectionSets SelectionSets => Sets;
+        public AcadUtility Utility => Util;
+        public long HWND => 0x20020;
+        public IAcadApplication Application => App;
 
         /// <summary>Copies the entities into Owner (a block; model space when missing) and returns the copies.</summary>
-        public virtual object CopyObjects(object Objects, object Owner, ref object IdPairs)
+        public object CopyObjects(object Objects, object Owner, ref object IdPairs)
         {
             var owner = Owner as Block ?? Space;
             if (!(Objects is Array array)) throw Err.Invalid();
@@ -69,10 +69,10 @@ namespace AcadStub
             return sources.Select(e => (object)owner.Append(e.Copy())).ToArray();
         }
 
-        public virtual event AcadDocument.BeginCommandEventHandler BeginCommand;
-        public virtual event AcadDocument.EndCommandEventHandler EndCommand;
+        public event AcadDocument.BeginCommandEventHandler BeginCommand;
+        public event AcadDocument.EndCommandEventHandler EndCommand;
         /// <summary>No LISP runs here, so this never fires.</summary>
-        public virtual event AcadDocument.BeginLispEventHandler BeginLisp { add { } remove { } }
+        public event AcadDocument.BeginLispEventHandler BeginLisp { add { } remove { } }
 
         /// <summary>
         /// Prints "> command" and runs it. Space, CR and LF each end one input: the first is the
@@ -80,7 +80,7 @@ namespace AcadStub
         /// after the last of them is left unentered. RECTANG, PLINE and -BOUNDARY are carried out,
         /// other commands are not. BeginCommand and EndCommand fire around every command.
         /// </summary>
-        public virtual void SendCommand(string Command)
+        public void SendCommand(string Command)
         {
             var parts = (Command ?? "").Split(' ', '\r', '\n');
             Io.Print(("> " + string.Join(" ", parts.Where(s => s != ""))).TrimEnd());

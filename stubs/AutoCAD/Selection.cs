@@ -35,40 +35,40 @@ namespace AcadStub
         internal string SetName;
         internal readonly List<Entity> Items = new List<Entity>();
 
-        public virtual AcadEntity Item(object Index)
+        public AcadEntity Item(object Index)
         {
             int i = Convert.ToInt32(Index);
             if (i < 0 || i >= Items.Count) throw Err.Invalid();
             return Items[i];
         }
 
-        public virtual int Count => Items.Count;
-        public virtual string Name => SetName;
-        public virtual IEnumerator GetEnumerator() => Items.ToList().GetEnumerator();
+        public int Count => Items.Count;
+        public string Name => SetName;
+        public IEnumerator GetEnumerator() => Items.ToList().GetEnumerator();
 
         /// <summary>Deletes the entities from the drawing and empties the set.</summary>
-        public virtual void Erase()
+        public void Erase()
         {
             foreach (var e in Items.Where(e => e.Owner != null).ToList()) e.Delete();
             Items.Clear();
         }
 
-        public virtual void AddItems(object pSelSet) => Entities(pSelSet).ForEach(Add);
+        public void AddItems(object pSelSet) => Entities(pSelSet).ForEach(Add);
         /// <summary>Takes an array of entities, as the host does; anything else is an invalid argument.</summary>
-        public virtual void RemoveItems(object Objects) => Entities(Objects).ForEach(e => Items.Remove(e));
-        public virtual void Clear() => Items.Clear();
+        public void RemoveItems(object Objects) => Entities(Objects).ForEach(e => Items.Remove(e));
+        public void Clear() => Items.Clear();
         /// <summary>Removes the set from the document's selection sets.</summary>
-        public virtual void Delete() => Doc.Sets.List.Remove(this);
+        public void Delete() => Doc.Sets.List.Remove(this);
 
         /// <summary>Only acSelectionSetAll: every entity that passes the filter, without asking.</summary>
-        public virtual void Select(AcSelect Mode, object Point1 = null, object Point2 = null, object FilterType = null, object FilterData = null)
+        public void Select(AcSelect Mode, object Point1 = null, object Point2 = null, object FilterType = null, object FilterData = null)
         {
             if (Mode != AcSelect.acSelectionSetAll) throw Err.Invalid();
             var pass = Filter(FilterType, FilterData);
             Doc.Space.Items.Where(pass).ToList().ForEach(Add);
         }
 
-        public virtual void SelectOnScreen(object FilterType = null, object FilterData = null)
+        public void SelectOnScreen(object FilterType = null, object FilterData = null)
         {
             var pass = Filter(FilterType, FilterData);
             while (true)

@@ -33,29 +33,29 @@ namespace AcadStub
         }
 
         /// <summary>Applies to the next Get* call only; bit 128 lets any text end it.</summary>
-        public virtual void InitializeUserInput(int Bits, object KeyWordList = null) => bits = Bits;
+        public void InitializeUserInput(int Bits, object KeyWordList = null) => bits = Bits;
 
         /// <summary>The text that ended the last Get* call.</summary>
-        public virtual string GetInput() => input;
+        public string GetInput() => input;
 
-        public virtual double AngleFromXAxis(object StartPoint, object EndPoint)
+        public double AngleFromXAxis(object StartPoint, object EndPoint)
         {
             var a = Geo.Pt(StartPoint);
             var b = Geo.Pt(EndPoint);
             return Geo.Norm(Math.Atan2(b[1] - a[1], b[0] - a[0]));
         }
 
-        public virtual object GetPoint(object Point = null, object Prompt = null) => AskPoint(Prompt);
+        public object GetPoint(object Point = null, object Prompt = null) => AskPoint(Prompt);
 
         /// <summary>Picks the entity nearest to the answered point.</summary>
-        public virtual void GetEntity(out object Object, out object PickedPoint, object Prompt = null)
+        public void GetEntity(out object Object, out object PickedPoint, object Prompt = null)
         {
             var p = AskPoint(Prompt);
             Object = Doc.Nearest(p, e => true) ?? throw Err.Cancel();
             PickedPoint = p;
         }
 
-        public virtual void Prompt(string Message) => Io.Print(("? " + Io.Clean(Message)).TrimEnd());
+        public void Prompt(string Message) => Io.Print(("? " + Io.Clean(Message)).TrimEnd());
 
         /// <summary>An empty line or the end of input cancels; other text is asked again, or with
         /// bit 128 set ends the call with the keyword error and becomes GetInput's text.</summary>
