@@ -52,14 +52,16 @@ Public Module Cad
     End Function
 
     ''' <summary>
+    ''' The entities in model space, in drawing order.
+    ''' </summary>
+    Public Function Entities() As List(Of AutoCAD.AcadEntity)
+        Return Enumerable.Range(0, Thisdrawing.ModelSpace.Count).Select(Function(index) Thisdrawing.ModelSpace.Item(index)).ToList()
+    End Function
+
+    ''' <summary>
     ''' The texts in model space, in drawing order.
     ''' </summary>
     Public Function Texts() As List(Of AutoCAD.AcadText)
-        Dim found As New List(Of AutoCAD.AcadText)
-        For index As Integer = 0 To Thisdrawing.ModelSpace.Count - 1
-            Dim ent As AutoCAD.AcadEntity = Thisdrawing.ModelSpace.Item(index)
-            If ent.ObjectName = "AcDbText" Then found.Add(ent)
-        Next
-        Return found
+        Return Entities().Where(Function(ent) ent.ObjectName = "AcDbText").Cast(Of AutoCAD.AcadText)().ToList()
     End Function
 End Module

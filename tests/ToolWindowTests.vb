@@ -112,10 +112,6 @@ Public Class ToolWindowTests
         Return String.Concat({"0", "A", "B", "C"}.Select(Function(name) If(test(Thisdrawing.Layers.Item(name)), name, "-")))
     End Function
 
-    Private Function Entities() As List(Of AutoCAD.AcadEntity)
-        Return Enumerable.Range(0, Thisdrawing.ModelSpace.Count).Select(Function(index) CType(Thisdrawing.ModelSpace.Item(index), AutoCAD.AcadEntity)).ToList()
-    End Function
-
     Private Function Described(ent As AutoCAD.AcadEntity) As String
         Dim text As String = ent.ObjectName & " " & ent.Layer & " " & CInt(ent.color)
         If TypeOf ent Is AutoCAD.AcadLWPolyline Then text &= " " & Joined(CType(ent, AutoCAD.AcadLWPolyline).Coordinates)

@@ -22,12 +22,7 @@ Public Class WallNodeTests
 
     ''' <summary>Model-space entities of one kind, in drawing order.</summary>
     Private Function Ents(objectName As String) As List(Of Object)
-        Dim found As New List(Of Object)
-        For index As Integer = 0 To Thisdrawing.ModelSpace.Count - 1
-            Dim ent As Object = Thisdrawing.ModelSpace.Item(index)
-            If ent.ObjectName = objectName Then found.Add(ent)
-        Next
-        Return found
+        Return Entities().Where(Function(ent) ent.ObjectName = objectName).Cast(Of Object)().ToList()
     End Function
 
     ''' <summary>What the stand-in printed, line by line.</summary>

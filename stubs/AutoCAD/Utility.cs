@@ -28,7 +28,7 @@ namespace AcadStub
         /// <summary>Prints the prompt and reads the answer; null at the end of input.</summary>
         internal string Ask(string prompt)
         {
-            Io.Print(("? " + Io.Clean(prompt)).TrimEnd());
+            Prompt(prompt);
             return Answers != null && Answers.Count > 0 ? Answers.Dequeue() : Console.In.ReadLine();
         }
 

@@ -107,7 +107,7 @@ Public Class FormLogIn
         yh_nm_zc = JsonMapper.ToJson(New Dictionary(Of String, String) From {
          {"mobile", smobile}, {"event", "login"}})
 
-        n_Post = httpPost(GetSetting("XiaoChuiCAD", "服务器", "Url", "https://www.vendor.example/") & "api/sms/sendSms", yh_nm_zc)
+        n_Post = httpPost(ServerUrl("https://www.vendor.example/") & "api/sms/sendSms", yh_nm_zc)
         If InStr(n_Post, "手机号不正确") <> 0 Then
             LabUserTel.Text = "手机号不正确"
         End If
@@ -145,7 +145,7 @@ Public Class FormLogIn
         rf.Add("processorid", MyCpuId)
         yh_nm_zc = JsonMapper.ToJson(rf)
 
-        strUrl1 = GetSetting("XiaoChuiCAD", "服务器", "Url", "https://www.vendor.example/") & "index/user/loginForGer"
+        strUrl1 = ServerUrl("https://www.vendor.example/") & "index/user/loginForGer"
 
         n_Post = httpPost(strUrl1, yh_nm_zc)
         TextBox1.Text = n_Post
@@ -199,7 +199,7 @@ Public Class FormLogIn
         yh_nm_zc = JsonMapper.ToJson(rf)
 
 
-        strUrl1 = GetSetting("XiaoChuiCAD", "服务器", "Url", "https://www.vendor.example/") & "index/user/loginForGer"
+        strUrl1 = ServerUrl("https://www.vendor.example/") & "index/user/loginForGer"
 
         n_Post = httpPost(strUrl1, yh_nm_zc)
 
@@ -276,7 +276,7 @@ Public Class FormLogIn
         Fh_Post = JsonMapper.ToJson(New Dictionary(Of String, String) From {
          {"user_id", Js_UserId}, {"onlinemah", MyCpuId}})
 
-        n_Post = httpPost(GetSetting("XiaoChuiCAD", "服务器", "Url", "https://www.vendor.example/") & "index/user/getUserInfo", Fh_Post)
+        n_Post = httpPost(ServerUrl("https://www.vendor.example/") & "index/user/getUserInfo", Fh_Post)
 
         TextBox1.Text = n_Post
 
@@ -394,8 +394,8 @@ Public Class FormLogIn
     ''' The URL follows the label text, which CheckVip sets to "修改密码" only for status 0.
     ''' </summary>
     Private Sub La_Wjmm_Click(sender As System.Object, e As System.EventArgs) Handles La_Wjmm.Click
-        Dim Url_Pay_wjmm As String = GetSetting("XiaoChuiCAD", "服务器", "Url", "https://www.vendor.example/") & "index/user/login.html"
-        Dim Url_Pay_xgmm As String = GetSetting("XiaoChuiCAD", "服务器", "Url", "https://www.vendor.example/") & "index/user/changepwd.html"
+        Dim Url_Pay_wjmm As String = ServerUrl("https://www.vendor.example/") & "index/user/login.html"
+        Dim Url_Pay_xgmm As String = ServerUrl("https://www.vendor.example/") & "index/user/changepwd.html"
         If La_Wjmm.Text = "忘记密码" Then
             OpenUrl(Url_Pay_wjmm)
         ElseIf La_Wjmm.Text = "修改密码" Then

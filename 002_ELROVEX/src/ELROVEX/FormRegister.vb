@@ -48,7 +48,7 @@ Public Class FormRegister
         Dic.Add("mobile", smobile)
         Dic.Add("event", "register")
         JsonPara = LitJson.JsonMapper.ToJson(Dic)
-        Dim shtml = httpPost(GetSetting("XiaoChuiCAD", "服务器", "Url", "https://www.regservice.example/") & "api/sms/sendSms", JsonPara)
+        Dim shtml = httpPost(ServerUrl("https://www.regservice.example/") & "api/sms/sendSms", JsonPara)
         Me.TextBox1.Text = shtml
         ' Any match position other than 0 counts as True. Later checks overwrite earlier ones, and
         ' a reply with none of these phrases leaves the old message in place.
@@ -75,7 +75,7 @@ Public Class FormRegister
         Dic.Add("cfpassword", scfpassword)
         Dic.Add("captcha", scaptcha)
         JsonPara = LitJson.JsonMapper.ToJson(Dic)
-        Dim shtml = httpPost(GetSetting("XiaoChuiCAD", "服务器", "Url", "https://www.regservice.example/") & "index/user/registerByUser", JsonPara)
+        Dim shtml = httpPost(ServerUrl("https://www.regservice.example/") & "index/user/registerByUser", JsonPara)
         Me.TextBox1.Text = shtml
         ' InStr gives the 1-based position of the match, or 0 if none, so "> 1" accepts only a
         ' match that starts after the first character of the reply.

@@ -87,6 +87,12 @@ Module Module_WebReg
         Next
         Return str
     End Function
+    ''' <summary>
+    ''' 服务器地址（以 / 结尾），读自设置；未设置时为 DefaultUrl。
+    ''' </summary>
+    Public Function ServerUrl(ByVal DefaultUrl As String) As String
+        Return GetSetting("XiaoChuiCAD", "服务器", "Url", DefaultUrl)
+    End Function
     Public Sub ReadData()
         susername = GetSetting("XiaoChuiCAD", "会员", "Name", "")
         smobile = GetSetting("XiaoChuiCAD", "会员", "TelNo", "")
