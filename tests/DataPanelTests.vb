@@ -109,13 +109,22 @@ Public Class DataPanelTests
         Placed("合计:3.8立方米", "syvarix-立方米汇总", 9000, 5000)
     End Sub
     <Fact>
-    Public Sub NumberingNumbersLabelsOfEachPrefixInSelectionOrder()
-        OpenDrawing(Labels)
+    Public Sub NumberingNumbersLabelsOfEachPrefixInSelectionOrderButNotTotalsOrNotes()
+        ' A prefix total and a note in another style and layer, between labels.
+        Dim drawing = Labels.Take(1).Concat({
+            "TEXT|text=板:15.000平方米|style=dorrezo_宋体|layer=syvarix-分类分类汇总|at=9000,0",
+            "TEXT|text=板:99|layer=0|at=3000,0"}).Concat(Labels.Skip(1)).ToArray()
+        Dim numbered = {"板1:12", "板:15.000平方米", "板:99", "墙1:4.5X2.9=13.05", "板2:8", "梁1:0.2X0.5X3=0.3", "梁2:1.6"}
+        OpenDrawing(drawing)
         Answer("ALL")
         Dim f = AreaPanel()
         Click(f.Button7)
-        Assert.Equal({"板1:12", "墙1:4.5X2.9=13.05", "板2:8", "梁1:0.2X0.5X3=0.3", "梁2:1.6"}, Texts().Select(Function(t) t.TextString))
+        Assert.Equal(numbered, Texts().Select(Function(t) t.TextString))
         Assert.Equal("已完成自动编号", f.LabJd.Text)
+        OpenDrawing(drawing)
+        Answer("ALL")
+        Click(VolumePanel().Button7)
+        Assert.Equal(numbered, Texts().Select(Function(t) t.TextString))
     End Sub
 
     <Fact>

@@ -66,12 +66,17 @@ Public Class LoginTests
         Environment.SetEnvironmentVariable("PATH", desktop & ":" & Environment.GetEnvironmentVariable("PATH"))
         Dim login = ShowLogin("13800000000", "mima")
         Click(login.LabLogIn)
+        ' Each xdg-open runs on its own: the next link is clicked once the last address is recorded.
+        Dim waitFor = Sub(lines As Integer)
+                          For wait = 1 To 50
+                              If File.Exists(opened) AndAlso File.ReadAllLines(opened).Length = lines Then Exit For
+                              Threading.Thread.Sleep(100)
+                          Next
+                      End Sub
         Click(login.LinkLabel3)
+        waitFor(1)
         Click(login.La_Wjmm)
-        For wait = 1 To 50
-            If File.Exists(opened) AndAlso File.ReadAllLines(opened).Length = 2 Then Exit For
-            Threading.Thread.Sleep(100)
-        Next
+        waitFor(2)
         Assert.Equal({Url_Pay, Server.Url & "index/user/login.html"}, File.ReadAllLines(opened))
         login.Dispose()
     End Sub

@@ -415,13 +415,13 @@ ErrorFlag:
         ReDim FenLei(0)
         Count1 = 0
         Count2 = 0
-        For i = 0 To Sset.Count - 1
+        For i = Sset.Count - 1 To 0 Step -1
             TextObj = Sset.Item(i)
             Text1 = TextObj.TextString
             If TextObj.StyleName <> TextStyle Or VBAPI.Left(TextObj.Layer, 7) <> "syvarix" Or VBAPI.Right(TextObj.Layer, 2) <> "文字" Then
-                Sset.RemoveItems(i)
+                Sset.RemoveItems(New Object() {TextObj})
             ElseIf InStr(Text1, "平方米") > 0 Or InStr(Text1, "立方米") > 0 Then
-                Sset.RemoveItems(i)
+                Sset.RemoveItems(New Object() {TextObj})
             ElseIf InStr(Text1, ":") > 1 Then
                 ' Here the prefix excludes the colon, e.g. "板" from "板:12".
                 n = InStr(Text1, ":") - 1

@@ -403,14 +403,14 @@ MyNext:
         Count1 = 0
         Count2 = 0
         '分类
-        For n = 0 To Sset.Count - 1
+        For n = Sset.Count - 1 To 0 Step -1
             TextObj = Sset.Item(n)
             Per1 = TextObj.TextString
             '筛选
             If TextObj.StyleName <> TextStyle Or VBAPI.Left(TextObj.Layer, 7) <> "syvarix" Or VBAPI.Right(TextObj.Layer, 2) <> "文字" Then
-                Sset.RemoveItems(n)
+                Sset.RemoveItems(New Object() {TextObj})
             ElseIf InStr(Per1, "平方米") > 0 Or InStr(Per1, "立方米") > 0 Then
-                Sset.RemoveItems(n)
+                Sset.RemoveItems(New Object() {TextObj})
             ElseIf InStr(Per1, ":") > 1 Then
                 ' The prefix is everything before the colon, including any digits already there.
                 Pos = InStr(Per1, ":") - 1
