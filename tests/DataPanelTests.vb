@@ -64,6 +64,8 @@ Public Class DataPanelTests
         Click(AreaPanel().Button2)
         Answer("ALL", "9000,5000")
         Click(VolumePanel().Button2)
+        Answer("0,5000", "9000,6000") ' summed again: the colour parked first stays
+        Click(VolumePanel().Button2)
         Placed("合计:33.05平方米", "syvarix-汇总图层", 9000, 0)
         Placed("合计:1.9立方米", "syvarix-立方汇总图层", 9000, 5000)
         Assert.Equal({6, 6, 6, 6, 6}, Texts().Take(5).Select(Function(t) CInt(t.color)))
@@ -81,9 +83,14 @@ Public Class DataPanelTests
         Assert.Contains("? 汇总颜色还原完成……", printed.ToString())
     End Sub
 
+    ''' <summary>
+    ''' A cancelled point places nothing; a label whose value is no number is left out, unmarked.
+    ''' </summary>
     <Fact>
     Public Sub TotalsByPrefixWriteOneLinePerPrefix()
-        OpenDrawing(Labels)
+        OpenDrawing(Labels.Concat({"TEXT|text=柱:0.4X0.4" & Area & "3000,0"}).ToArray())
+        Answer("ALL", "")
+        Click(AreaPanel().Button3)
         Answer("ALL", "9000,0", "")
         Click(AreaPanel().Button3)
         Answer("ALL", "9000,5000")
@@ -91,7 +98,8 @@ Public Class DataPanelTests
         Placed("板:20.000平方米", "syvarix-分类分类汇总", 9000, 0)
         Placed("墙:13.050平方米", "syvarix-分类分类汇总", 9000, 3500)
         Placed("梁:1.900立方米", "syvarix-立方分类分类汇总", 9000, 5000)
-        Assert.Equal(8, Texts().Count)
+        Assert.Equal(9, Texts().Count)
+        Assert.Equal(256, CInt(Texts()(5).color))
     End Sub
 
     <Fact>
@@ -141,18 +149,21 @@ Public Class DataPanelTests
     End Sub
     <Fact>
     Public Sub SummaryExportWritesARowPerGroupedBlockAndLabelAndTheirTotal()
-        Const Group = "|block=DORREZO202612152226201|color=2"
+        ' The tenth block of a second, and another tool's block whose name is as long as most of ours.
+        Const Group = "|block=DORREZO2026121522262010|color=2"
         OpenDrawing(
             "TEXT|text=梁:0.2X0.5X3=0.3" & Group & Cube & "0,5000",
             "TEXT|text=梁:1.6" & Group & Cube & "1000,5000",
-            "INSERT|name=DORREZO202612152226201|at=0,0",
+            "INSERT|name=DORREZO2026121522262010|at=0,0",
             "TEXT|text=板:12" & Area & "0,0",
-            "TEXT|text=墙:4.5X2.9=13.05" & Wall & "1000,0")
+            "TEXT|text=墙:4.5X2.9=13.05" & Wall & "1000,0",
+            "TEXT|text=板:5|block=ANOTHERTOOLBLOCK000001" & Area & "0,0",
+            "INSERT|name=ANOTHERTOOLBLOCK000001|at=5000,0")
         Answer("ALL")
         Click(AreaPanel().Button9)
         Assert.Equal("序号,工程量计算式,小计" & vbCrLf & "1,梁:1.6+梁:0.2X0.5X3=0.3,1.9" & vbCrLf & "2,板:12,12" & vbCrLf &
                      "3,墙:4.5X2.9=13.05,13.05" & vbCrLf & ",合计,26.95" & vbCrLf, FileText)
-        Assert.Equal(3, Thisdrawing.ModelSpace.Count)
+        Assert.Equal(4, Thisdrawing.ModelSpace.Count)
     End Sub
     <Fact>
     Public Sub ExportWritesTheLabelsToTheFileNamedInTheSaveDialog()

@@ -123,6 +123,7 @@ Public Class SlabBeamTests
         Answer("0,0", "6000,0", "")
         Click(panel.Button2)
         Answer("0,1000", "6000,1000", "")
+        panel.ComboBox2.Text = "" ' no size: the last one stays
         Click(panel.Button10)
         Answer("0,2000", "6000,2000", "")
         Click(panel.Button12)
@@ -190,11 +191,18 @@ Public Class SlabBeamTests
         Assert.Equal({3000.0, 500.0}, {leader.EndPoint(0), leader.EndPoint(1)})
     End Sub
 
+    ''' <summary>
+    ''' In the drawing the user has switched to since the last command.
+    ''' </summary>
     <Fact>
     Public Sub SlabThicknessDeducted()
+        OpenDrawing()
+        Dim before = Thisdrawing
         OpenDrawing("LINE|from=0,0|to=6000,0")
+        Dim panel = BeamPanel()
+        Thisdrawing = before
         Answer("3000,0", "3000,-500", "")
-        Click(BeamPanel().Button6)
+        Click(panel.Button6)
         Assert.Equal({"扣板厚:-6X0.12=-0.72" & Beam & "3000,-500|100"}, Labels())
     End Sub
 
@@ -214,10 +222,11 @@ Public Class SlabBeamTests
 
     <Fact>
     Public Sub BeamLabelsCompleted()
-        OpenDrawing("TEXT|at=0,0|text=KL1 300X600", "TEXT|at=0,500|text=KL1", "TEXT|at=0,1000|text=KL2")
+        OpenDrawing("TEXT|at=0,0|text=KL1 300X600", "TEXT|at=0,500|text=KL1", "TEXT|at=0,1000|text=KL2",
+                    "TEXT|at=0,1500|text=KL3 250X500 N4", "TEXT|at=0,2000|text=KL3")
         Answer("ALL")
         Click(BeamPanel().Button7)
-        Assert.Equal({"KL1 300X600", "KL1 300X600", "KL2"}, Strings())
+        Assert.Equal({"KL1 300X600", "KL1 300X600", "KL2", "KL3 250X500 N4", "KL3 250X500"}, Strings())
     End Sub
 
     <Fact>
@@ -245,9 +254,13 @@ Public Class SlabBeamTests
     <Fact>
     Public Sub BeamVolumeByTwoPoints()
         OpenDrawing()
+        Dim panel = ConcretePanel()
         Answer("0,0", "5000,0", "")
-        Click(ConcretePanel().Button2)
-        Assert.Equal({"梁立方:0.20X0.49X5.000=0.490" & Cube & "2500,60|50"}, Labels())
+        Click(panel.Button2)
+        panel.ComboBox2.Text = "" ' no size: the last one stays
+        Answer("0,1000", "5000,1000", "")
+        Click(panel.Button2)
+        Assert.Equal({"梁立方:0.20X0.49X5.000=0.490" & Cube & "2500,60|50", "梁立方:0.20X0.49X5.000=0.490" & Cube & "2500,1060|50"}, Labels())
     End Sub
 
     <Fact>

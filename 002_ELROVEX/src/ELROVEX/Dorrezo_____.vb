@@ -67,15 +67,15 @@ Public Class Form6修改与数据处理
                         Sum = Sum + MidNum
                         ' The note's current colour is parked in Thickness before it turns
                         ' magenta, so Button6 can restore it later. Magenta also marks the note as
-                        ' already summed.
-                        TextObj.Thickness = TextObj.color
+                        ' already summed, and a note summed again keeps the colour parked first.
+                        If TextObj.color <> ACAD_COLOR.acMagenta Then TextObj.Thickness = TextObj.color
                         TextObj.color = ACAD_COLOR.acMagenta
                     ElseIf InStr(Text1, ":") > 0 Then
                         n = InStr(Text1, ":")
                         MidNum = 0
                         MidNum = CDbl(Mid(Text1, n + 1))
                         Sum = Sum + MidNum
-                        TextObj.Thickness = TextObj.color
+                        If TextObj.color <> ACAD_COLOR.acMagenta Then TextObj.Thickness = TextObj.color
                         TextObj.color = ACAD_COLOR.acMagenta
                     End If
                 End If
@@ -129,7 +129,9 @@ ErrorFlag:
             If m = 0 Then
                 Exit Sub
             End If
+            Err.Clear()
             InsertPt = Thisdrawing.Utility.GetPoint(, "指定位置")
+            If Err.Number <> 0 Then Exit Sub
             ReDim Arry1(0)
             ReDim FenLei(0)
             ' Both tables are rebuilt each round, so totals from earlier rounds are not carried
@@ -150,16 +152,20 @@ ErrorFlag:
                     ' The prefix keeps the colon, e.g. "板1:" from "板1:3*4=12". A note with "=" but
                     ' no ":" gets an empty prefix, so its area is grouped under "".
                     QianZhui = VBAPI.Left(Text1, n)
-                    QianZhui.Trim()
+                    QianZhui = QianZhui.Trim()
                     MidNum = 0
+                    ' A value that is not a number leaves the note out, unmarked.
+                    Err.Clear()
                     If InStr(Text1, "=") > 1 Then
                         n = InStr(Text1, "=")
                         MidNum = Trim(Mid(Text1, n + 1))
-                        TextObj.Thickness = TextObj.color
+                        If Err.Number <> 0 Then GoTo MyNext
+                        If TextObj.color <> ACAD_COLOR.acMagenta Then TextObj.Thickness = TextObj.color
                         TextObj.color = ACAD_COLOR.acMagenta
                     Else
                         MidNum = Trim(Mid(Text1, n + 1))
-                        TextObj.Thickness = TextObj.color
+                        If Err.Number <> 0 Then GoTo MyNext
+                        If TextObj.color <> ACAD_COLOR.acMagenta Then TextObj.Thickness = TextObj.color
                         TextObj.color = ACAD_COLOR.acMagenta
                     End If
 
@@ -170,6 +176,7 @@ ErrorFlag:
                     Arry1(Count1) = QianZhui & "," & MidNum
                     Count1 = Count1 + 1
                 End If
+MyNext:
                 DoEvents()
             Next
             m = UBound(FenLei)
@@ -426,7 +433,7 @@ ErrorFlag:
                 ' Here the prefix excludes the colon, e.g. "板" from "板:12".
                 n = InStr(Text1, ":") - 1
                 QianZhui = VBAPI.Left(Text1, n)
-                QianZhui.Trim()
+                QianZhui = QianZhui.Trim()
                 Call FenLei_add(QianZhui)
             End If
             DoEvents()
@@ -441,7 +448,7 @@ ErrorFlag:
                 Text1 = TextObj.TextString
                 If InStr(Text1, ":") > 1 Then
                     n = InStr(Text1, ":") - 1
-                    QianZhui2 = VBAPI.Left(Text1, n)
+                    QianZhui2 = Trim(VBAPI.Left(Text1, n))
                     If QianZhui = QianZhui2 Then
                         MidValue = Mid(Text1, n + 1)
                         Num = Num + 1

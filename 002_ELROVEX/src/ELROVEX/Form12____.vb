@@ -38,6 +38,7 @@ Public Class Form12梁砼计算
         Call ComboBox_AddItem(Me.ComboBox2)
         '输入编号
         QianZhui = Me.ComboBox1.Text
+        Thisdrawing = AcadApp.ActiveDocument
         '设置图层
         Layerobj = Thisdrawing.Layers.Add("syvarix-梁砼立方-线")
         Layerobj = Thisdrawing.Layers.Add("syvarix-梁砼立方-文字")
@@ -50,7 +51,6 @@ Public Class Form12梁砼计算
         TextHeight = Trim(ComboBox5.Text)
 
         '设置文字样式
-        Thisdrawing = AcadApp.ActiveDocument
         Call Cjwzys("dorrezo_宋体", "宋体", 1, 0)
 
     End Sub
@@ -63,19 +63,16 @@ Public Class Form12梁砼计算
         ' is not a number raises an error.
         Inti = InStr(Lbz, "X")
         If Inti > 0 Then
-            Width1 = Strings.Left(Lbz, Inti - 1)
-            Height1 = Mid(Lbz, Inti + 1)
+            Width1 = Strings.Left(Lbz, Inti - 1) / 1000
+            Height1 = Mid(Lbz, Inti + 1) / 1000
         Else
 
             Inti = InStr(Lbz, "×")
             If Inti > 0 Then
-                Width1 = Strings.Left(Lbz, Inti - 1)
-                Height1 = Mid(Lbz, Inti + 1)
+                Width1 = Strings.Left(Lbz, Inti - 1) / 1000
+                Height1 = Mid(Lbz, Inti + 1) / 1000
             End If
         End If
-        '扩大1000
-        Width1 = Width1 / 1000
-        Height1 = Height1 / 1000
     End Sub
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         '普通交互画梁，长度=梁底两点连线，底层连线为梁长

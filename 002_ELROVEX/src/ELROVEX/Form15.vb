@@ -28,7 +28,7 @@ Public Class Form15砼修改与数据处理
         Dim n As Long, m As Long, Pos As Long
         Dim Leng, Area, MyAngle As Double
         Dim FltrType(0) As Short, FltrData(0) As Object
-        ' Under Resume Next a note whose value text will not convert to Double adds nothing
+        ' Under Resume Next a note whose value text will not convert to Double is left out, unmarked,
         ' instead of aborting the whole selection.
         On Error Resume Next
         Cjwzys("dorrezo_宋体", "宋体", 1, 0)
@@ -64,28 +64,36 @@ Public Class Form15砼修改与数据处理
                     ' Reset first, because a failed conversion on the next line leaves the
                     ' previous note's value in place.
                     MyAngle = 0
+                    Err.Clear()
                     MyAngle = Mid(Per1, Pos + 1)
+                    If Err.Number <> 0 Then GoTo MyNext
                     SumX = SumX + MyAngle
                     ' The original colour is parked in Thickness so Button6 can put it back. A
-                    ' text with thickness 0 keeps its magenta when restored.
-                    TextObj.Thickness = TextObj.color
+                    ' text with thickness 0 keeps its magenta when restored, and a text summed
+                    ' again keeps the colour parked first.
+                    If TextObj.color <> AutoCAD.ACAD_COLOR.acMagenta Then TextObj.Thickness = TextObj.color
                     TextObj.color = AutoCAD.ACAD_COLOR.acMagenta  '紫红色
                 Else
                     If InStr(Per1, ":") > 0 Then
                         Pos = InStr(Per1, ":")
                         MyAngle = 0
+                        Err.Clear()
                         MyAngle = Mid(Per1, Pos + 1)
+                        If Err.Number <> 0 Then GoTo MyNext
                         SumX = SumX + MyAngle
-                        TextObj.Thickness = TextObj.color
+                        If TextObj.color <> AutoCAD.ACAD_COLOR.acMagenta Then TextObj.Thickness = TextObj.color
                         TextObj.color = AutoCAD.ACAD_COLOR.acMagenta  '紫红色
                     End If
                 End If
             End If
+MyNext:
             DoEvents()
         Next n
         If SumX <> 0 Then
             Per1 = "合计:" & CStr(Round(SumX, 3)) & "立方米"
+            Err.Clear()
             ent = Thisdrawing.Utility.GetPoint(, "指定位置")
+            If Err.Number <> 0 Then Exit Sub
             ' Only X and Y are taken from the picked point; Z stays 0.
             TextPoint(0) = ent(0)
             TextPoint(1) = ent(1)
@@ -125,7 +133,9 @@ Public Class Form15砼修改与数据处理
         If m = 0 Then Exit Sub
         ' The insertion point is asked for before scanning, even when nothing in the pick turns
         ' out to qualify.
+        Err.Clear()
         ent = Thisdrawing.Utility.GetPoint(, "指定位置")
+        If Err.Number <> 0 Then Exit Sub
         '统计
         ReDim Arry1(0)
         ReDim FenLei(0)
@@ -146,16 +156,20 @@ Public Class Form15砼修改与数据处理
                 ' The prefix keeps the colon, so "梁:1.2" groups under "梁:". A note with only "="
                 ' gets an empty prefix.
                 QianZhui = VBAPI.Left(Per1, Pos)
-                QianZhui.Trim()
+                QianZhui = QianZhui.Trim()
                 MyAngle = 0
+                ' A value that is not a number leaves the note out, unmarked.
+                Err.Clear()
                 If InStr(Per1, "=") > 1 Then
                     Pos = InStr(Per1, "=")
                     MyAngle = Trim(Mid(Per1, Pos + 1))
-                    TextObj.Thickness = TextObj.color
+                    If Err.Number <> 0 Then GoTo MyNext
+                    If TextObj.color <> AutoCAD.ACAD_COLOR.acMagenta Then TextObj.Thickness = TextObj.color
                     TextObj.color = AutoCAD.ACAD_COLOR.acMagenta  '紫红色
                 Else
                     MyAngle = Trim(Mid(Per1, Pos + 1))
-                    TextObj.Thickness = TextObj.color
+                    If Err.Number <> 0 Then GoTo MyNext
+                    If TextObj.color <> AutoCAD.ACAD_COLOR.acMagenta Then TextObj.Thickness = TextObj.color
                     TextObj.color = AutoCAD.ACAD_COLOR.acMagenta  '紫红色
                 End If
 
@@ -168,6 +182,7 @@ Public Class Form15砼修改与数据处理
                 Arry1(Count1) = QianZhui & "," & CStr(MyAngle)
                 Count1 = Count1 + 1
             End If
+MyNext:
             DoEvents()
         Next n
         '写入文字
@@ -288,7 +303,9 @@ MyNext:
         Next n
         If SumX <> 0 Then
             Per1 = "合计:" & CStr(Round(SumX, 3)) & "立方米"
+            Err.Clear()
             ent = Thisdrawing.Utility.GetPoint(, "指定位置")
+            If Err.Number <> 0 Then Exit Sub
             TextPoint(0) = ent(0)
             TextPoint(1) = ent(1)
             TextObj = Thisdrawing.ModelSpace.AddText(Per1, TextPoint, 200)
@@ -415,7 +432,7 @@ MyNext:
                 ' The prefix is everything before the colon, including any digits already there.
                 Pos = InStr(Per1, ":") - 1
                 QianZhui = VBAPI.Left(Per1, Pos)
-                QianZhui.Trim()
+                QianZhui = QianZhui.Trim()
                 '分类
                 FenLei_add(QianZhui)
             End If
@@ -432,7 +449,7 @@ MyNext:
                 '筛选
                 If InStr(Per1, ":") > 1 Then
                     Pos = InStr(Per1, ":") - 1
-                    QianZhui1 = VBAPI.Left(Per1, Pos)
+                    QianZhui1 = Trim(VBAPI.Left(Per1, Pos))
                     If QianZhui = QianZhui1 Then
                         '序号从1开始
                         CellText = Mid(Per1, Pos + 1)

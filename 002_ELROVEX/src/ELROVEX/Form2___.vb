@@ -77,12 +77,12 @@ Public Class Form2板计算
     Timer1.Enabled = False
     ComboBox_AddItem(ComboBox1)
     QianZhui = ComboBox1.Text
+    Thisdrawing = AcadApp.ActiveDocument
     Layerobj = Thisdrawing.Layers.Add("syvarix-板面积-线")
     Layerobj = Thisdrawing.Layers.Add("syvarix-板面积-文字")
     LayerNm_Line = "syvarix-板面积-线"
     LayerNm_Text = "syvarix-板面积-文字"
     TextHeight = Trim(ComboBox2.Text)
-    Thisdrawing = AcadApp.ActiveDocument
     Cjwzys("dorrezo_宋体", "宋体", 1, 0)
   End Sub
   Private Sub Form2板计算_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated

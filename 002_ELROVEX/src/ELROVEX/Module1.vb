@@ -918,9 +918,9 @@ Loop1:
                 XStr = GetXstr(TextObj.TextString)
                 If Len(XStr) > 4 Then
                     TextStr = TextObj.TextString
-                    ' Removes as many trailing characters as XStr has: "L1 300X600" (10
-                    ' characters) minus "300X600" (7) leaves "L1 ".
-                    PreStr = Left(TextStr, Len(TextStr) - Len(XStr))
+                    ' Keeps what stands before the size, which ends where its height ends:
+                    ' "L1 300X600 N4" leaves "L1 ".
+                    PreStr = Left(TextStr, InStrRev(TextStr, Split(XStr, "X")(1)) + Len(Split(XStr, "X")(1)) - 1 - Len(XStr))
                     Ladd_WXH(PreStr, XStr)
                 End If
             End If
@@ -1442,7 +1442,7 @@ BigLoop:
         Dim TmpStr As String = ""
 
         On Error Resume Next
-        If VB.Left(BlockRefObj.Name, 7) <> "DORREZO" And Len(BlockRefObj.Name) <> Len("DORREZO202208222243195") Then
+        If VB.Left(BlockRefObj.Name, 7) <> "DORREZO" Or Len(BlockRefObj.Name) < Len("DORREZO202208222243195") Then
             Exit Function
         End If
 
@@ -1473,6 +1473,7 @@ BigLoop:
                 Else
                     TmpStr = ""
                 End If
+                CurVal = 0
                 If TmpStr <> "" Then CurVal = TmpStr '将字符串TmpStr转为数值放入CurVal。
 
                 LineTxtVal = LineTxtVal + CurVal

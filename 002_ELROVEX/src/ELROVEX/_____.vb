@@ -37,12 +37,12 @@ Public Class Form3梁计算
         Call ComboBox_AddItem(ComboBox4)
 
         QianZhui = ComboBox1.Text
+        Thisdrawing = AcadApp.ActiveDocument
         Layerobj = Thisdrawing.Layers.Add("syvarix-梁面积-线")
         Layerobj = Thisdrawing.Layers.Add("syvarix-梁面积-文字")
         LayerNm_Line = "syvarix-梁面积-线"
         LayerNm_Text = "syvarix-梁面积-文字"
         TextHeight = Trim(ComboBox5.Text)
-        Thisdrawing = AcadApp.ActiveDocument
         '增加文字样式
         Call Cjwzys("dorrezo_宋体", "宋体", 1, 0)
     End Sub
@@ -425,21 +425,19 @@ L0:
         Lbz = ComboBox2.Text
         Inti = InStr(Lbz, "X")
         If Inti > 0 Then
-            Width1 = Strings.Left(Lbz, Inti - 1)
-            Height1 = Mid(Lbz, Inti + 1)
+            Width1 = Strings.Left(Lbz, Inti - 1) / 1000
+            Height1 = Mid(Lbz, Inti + 1) / 1000
         Else
             Inti = InStr(Lbz, "×")
             If Inti > 0 Then
-                Width1 = Strings.Left(Lbz, Inti - 1)
-                Height1 = Mid(Lbz, Inti + 1)
+                Width1 = Strings.Left(Lbz, Inti - 1) / 1000
+                Height1 = Mid(Lbz, Inti + 1) / 1000
             End If
 
         End If
         LeftVal = Trim(ComboBox3.Text)
         RightVal = Trim(ComboBox4.Text)
 
-        Width1 = Width1 / 1000
-        Height1 = Height1 / 1000
         LeftVal = LeftVal / 1000
         RightVal = RightVal / 1000
 
