@@ -96,6 +96,11 @@ Public Class LoginTests
         reg.TextBox_captcha.Text = "0"
         Click(reg.Lab_Reg)
         Assert.Equal("短信验证码不正确，请重新输入！", reg.LabMsg1.Text)
+        ' A box left empty gets its hint back when it loses focus: that is empty too.
+        reg.TextBox_username.Text = "请输入姓名"
+        Click(reg.Lab_Reg)
+        Assert.Equal("输入信息不完整，请重新输入！", reg.LabMsg1.Text)
+        reg.TextBox_username.Text = "李四"
         Click(reg.Lab_hqyzm)
         reg.TextBox_captcha.Text = Server.Code()
         Click(reg.Lab_Reg)

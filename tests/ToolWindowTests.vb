@@ -62,6 +62,11 @@ Public Class ToolWindowTests
         Dim placed = Entities().Where(Function(ent) ent.ObjectName = "AcDbBlockReference").Cast(Of AutoCAD.AcadBlockReference)().ToList()
         Assert.Equal({"GaoCheng 小锤蓝图-斜屋面高程-块 1000,2000,1500 1500", "GaoCheng 小锤蓝图-斜屋面高程-块 3000,4000,1500 1500"},
                      placed.Select(Function(marker) marker.Name & " " & marker.Layer & " " & Joined(marker.InsertionPoint) & " " & marker.GetAttributes()(0).TextString))
+        ' An empty height places nothing.
+        Form19.TextBox1.Text = ""
+        Answer("5000,6000", "")
+        Click(Form19.Button1)
+        Assert.Equal(2, Entities().Where(Function(ent) ent.ObjectName = "AcDbBlockReference").Count())
         Form19.Hide()
     End Sub
 

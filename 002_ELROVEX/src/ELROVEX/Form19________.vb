@@ -15,6 +15,7 @@ Public Class Form19斜屋面布置高程点
             ' Cleared each pass; only a placed point sets it True again, so cancelling the pick
             ' ends the loop.
             IsOk1 = False
+            If Not IsNumeric(TextBox1.Text) Then Exit Sub
             Gc = TextBox1.Text   '插入高程的高度值
             InsertAttBlock_GaoCheng(Gc)
         Loop While IsOk1 = True

@@ -63,7 +63,9 @@ Public Class FormRegister
         spassword = Me.TextBox_password.Text.Trim
         scfpassword = Me.TextBox_cfpassword.Text.Trim
         scaptcha = Me.TextBox_captcha.Text.Trim
-        If susername = "" Or smobile = "" Or spassword = "" Or scfpassword = "" Or scaptcha = "" Then
+        ' An untouched box, or one left empty, holds its hint: that counts as empty.
+        If susername = "" Or susername = "请输入姓名" Or smobile = "" Or smobile = "手机号码" Or spassword = "" Or spassword = "请输入密码" _
+            Or scfpassword = "" Or scfpassword = "请输入密码" Or scaptcha = "" Or scaptcha = "8888" Then
             Me.LabMsg1.Text = "输入信息不完整，请重新输入！"
             Exit Sub
         End If
