@@ -112,6 +112,10 @@ Public Class WallNodeTests
         Assert.Contains("> -boundary 1500.123,2000", Output(printed))
         Assert.Equal("小锤蓝图-墙线", Ents("AcDbPolyline")(1).Layer)
         Assert.True(Ents("AcDbPolyline")(1).Closed)
+        ' A cancelled pick sends no boundary at the earlier point.
+        Answer("")
+        Click(Wall().Button3)
+        Assert.Single(Output(printed), Function(l) l.StartsWith("> -boundary"))
     End Sub
 
     <Fact>
@@ -164,10 +168,13 @@ Public Class WallNodeTests
             Placed(t, WallText, 0, y)
             Assert.Equal(100, t.Height)
         Next
-        ' Each pick places another copy of the formula.
+        ' Each pick places another copy of the formula; boxes left empty keep their earlier sizes.
+        f.TextBox1.Text = ""
+        f.TextBox4.Text = ""
         Answer("5000,0", "6000,0", "")
         Click(f.Button1)
         Assert.Equal(10, Texts().Count)
+        Assert.Equal("扣:-1.2X2.1X2+(1.2+1.2+2.1+2.1)X0.25+(1.5+1.5+3+3)X0.2=-1.59", Texts().Last().TextString)
         f.Close()
     End Sub
 
@@ -204,6 +211,13 @@ Public Class WallNodeTests
         Answer("0,0", "3000,0", "")
         Click(Node().Button3)
         Assert.Contains("> PLINE", Output(printed))
+        Assert.Equal(NodeLine, Ents("AcDbPolyline").Single().Layer)
+        ' After the user turns to another open drawing, the layer is made in that one.
+        Dim old = Thisdrawing
+        OpenDrawing()
+        Thisdrawing = old
+        Answer("0,0", "3000,0", "")
+        Click(Node().Button3)
         Assert.Equal(NodeLine, Ents("AcDbPolyline").Single().Layer)
     End Sub
 

@@ -95,11 +95,9 @@ Public Class Form17扣门窗洞面积计算
         ' that field at its value from the previous click. A combination that matches no branch
         ' leaves TextStr empty, so nothing is placed.
         On Error Resume Next
-        Md_W = CDbl(TextBox1.Text)                                             '门洞宽
-        Md_H = CDbl(TextBox2.Text)                                             '门洞高
         ' Inputs are millimetres. The formula text and area are in metres and square metres.
-        Md_W = Md_W / 1000                                                     '毫米转米
-        Md_H = Md_H / 1000                                                     '毫米转米
+        Md_W = CDbl(TextBox1.Text) / 1000                                      '门洞宽 毫米转米
+        Md_H = CDbl(TextBox2.Text) / 1000                                      '门洞高 毫米转米
         TextStr = ""    '初始化置空文字
         ''        单面 不算侧边        ''
         If Cblx = "单面" And Cbjs = "不算" Then
@@ -125,8 +123,7 @@ Public Class Form17扣门窗洞面积计算
             ''        单面 考虑侧边 三面        ''
         ElseIf Cblx = "单面" And Cbjs = "三面" Then
 
-            Mcdh = CDbl(TextBox4.Text)                                     '门侧厚度
-            Mcdh = Mcdh / 1000
+            Mcdh = CDbl(TextBox4.Text) / 1000                              '门侧厚度
             Str_Mcdh = Trim(Mcdh)
             If VBAPI.Left(Str_Mcdh, 1) = "." Then Str_Mcdh = "0" & Str_Mcdh
 
@@ -149,8 +146,7 @@ Public Class Form17扣门窗洞面积计算
             ''        双面 考虑侧边 三面        ''
         ElseIf Cblx = "双面" And Cbjs = "三面" Then
 
-            Mcdh = CDbl(TextBox4.Text)                                     '门侧厚度
-            Mcdh = Mcdh / 1000
+            Mcdh = CDbl(TextBox4.Text) / 1000                              '门侧厚度
             Str_Mcdh = Trim(Mcdh)
             If VBAPI.Left(Str_Mcdh, 1) = "." Then Str_Mcdh = "0" & Str_Mcdh
 
@@ -169,8 +165,7 @@ Public Class Form17扣门窗洞面积计算
             ''        单面 考虑侧边 四面        ''
         ElseIf Cblx = "单面" And Cbjs = "四面" Then
 
-            Mcdh = CDbl(TextBox4.Text)                                     '门侧厚度
-            Mcdh = Mcdh / 1000
+            Mcdh = CDbl(TextBox4.Text) / 1000                              '门侧厚度
             Str_Mcdh = Trim(Mcdh)
             If VBAPI.Left(Str_Mcdh, 1) = "." Then Str_Mcdh = "0" & Str_Mcdh
 
@@ -189,8 +184,7 @@ Public Class Form17扣门窗洞面积计算
             ''        双面 考虑侧边 四面        ''
         ElseIf Cblx = "双面" And Cbjs = "四面" Then
 
-            Mcdh = CDbl(TextBox4.Text)                                     '门侧厚度
-            Mcdh = Mcdh / 1000
+            Mcdh = CDbl(TextBox4.Text) / 1000                              '门侧厚度
             Str_Mcdh = Trim(Mcdh)
             If VBAPI.Left(Str_Mcdh, 1) = "." Then Str_Mcdh = "0" & Str_Mcdh
 
@@ -208,23 +202,19 @@ Public Class Form17扣门窗洞面积计算
             ''        单面 考虑侧边 双套 做不同窗洞侧边宽        ''
         ElseIf Cblx = "单面" And Cbjs = "双套" Then
 
-            Mcdh = CDbl(TextBox4.Text)                                     '门侧厚度
-            Mcdh = Mcdh / 1000
+            Mcdh = CDbl(TextBox4.Text) / 1000                              '门侧厚度
             Str_Mcdh = Trim(Mcdh)
             If VBAPI.Left(Str_Mcdh, 1) = "." Then Str_Mcdh = "0" & Str_Mcdh
 
-            Jcbk = CDbl(TextBox5.Text)  '室内加工侧边宽
-            Jcbk = Jcbk / 1000
+            Jcbk = CDbl(TextBox5.Text) / 1000 '室内加工侧边宽
             Str_Jcbk = Trim(Jcbk)
             If VBAPI.Left(Str_Jcbk, 1) = "." Then Str_Jcbk = "0" & Str_Jcbk
 
-            Jcbg = CDbl(TextBox6.Text)                                      '室内加工侧边高
-            Jcbg = Jcbg / 1000
+            Jcbg = CDbl(TextBox6.Text) / 1000                               '室内加工侧边高
             Str_Jcbg = Trim(Jcbg)
             If VBAPI.Left(Str_Jcbg, 1) = "." Then Str_Jcbg = "0" & Str_Jcbg
 
-            Jcbh = CDbl(TextBox7.Text)                                      '室内加工侧边厚
-            Jcbh = Jcbh / 1000
+            Jcbh = CDbl(TextBox7.Text) / 1000                               '室内加工侧边厚
             Str_Jcbh = Trim(Jcbh)
             If VBAPI.Left(Str_Jcbh, 1) = "." Then Str_Jcbh = "0" & Str_Jcbh
 
@@ -246,23 +236,19 @@ Public Class Form17扣门窗洞面积计算
             ''        双面 考虑侧边 双套 做不同窗洞侧边宽        ''
         ElseIf Cblx = "双面" And Cbjs = "双套" Then
 
-            Mcdh = CDbl(TextBox4.Text)                                     '门侧厚度
-            Mcdh = Mcdh / 1000
+            Mcdh = CDbl(TextBox4.Text) / 1000                              '门侧厚度
             Str_Mcdh = Trim(Mcdh)
             If VBAPI.Left(Str_Mcdh, 1) = "." Then Str_Mcdh = "0" & Str_Mcdh
 
-            Jcbk = CDbl(TextBox5.Text)  '室内加工侧边宽
-            Jcbk = Jcbk / 1000
+            Jcbk = CDbl(TextBox5.Text) / 1000 '室内加工侧边宽
             Str_Jcbk = Trim(Jcbk)
             If VBAPI.Left(Str_Jcbk, 1) = "." Then Str_Jcbk = "0" & Str_Jcbk
 
-            Jcbg = CDbl(TextBox6.Text)                                      '室内加工侧边高
-            Jcbg = Jcbg / 1000
+            Jcbg = CDbl(TextBox6.Text) / 1000                               '室内加工侧边高
             Str_Jcbg = Trim(Jcbg)
             If VBAPI.Left(Str_Jcbg, 1) = "." Then Str_Jcbg = "0" & Str_Jcbg
 
-            Jcbh = CDbl(TextBox7.Text)
-            Jcbh = Jcbh / 1000
+            Jcbh = CDbl(TextBox7.Text) / 1000 
             Str_Jcbh = Trim(Jcbh)
             If VBAPI.Left(Str_Jcbh, 1) = "." Then Str_Jcbh = "0" & Str_Jcbh
 
@@ -287,8 +273,10 @@ Public Class Form17扣门窗洞面积计算
         If TextStr = "" Then Exit Sub
         ForceForegroundWindow(AcadHwnd)
         ' The active document is re-read on every placement, so text goes into whichever drawing
-        ' is active now.
+        ' is active now; Load's layer and style are made there too.
         Thisdrawing = AcadApp.ActiveDocument
+        Layerobj = Thisdrawing.Layers.Add(LayerNm_Text)
+        Cjwzys(TxStyle, "宋体", 1, 0)
 
         ' Each pick places another copy of the same formula. The loop ends only when GetPoint
         ' raises an error, as when the pick is cancelled, which jumps to L0.

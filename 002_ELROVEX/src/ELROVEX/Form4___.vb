@@ -17,6 +17,7 @@ Public Class Form4墙计算
 
         QianZhui = ComboBox1.Text
 
+        Thisdrawing = AcadApp.ActiveDocument
         Layerobj = Thisdrawing.Layers.Add("syvarix-墙面积-线")
         Layerobj = Thisdrawing.Layers.Add("syvarix-墙面积-文字")
 
@@ -26,7 +27,6 @@ Public Class Form4墙计算
         TextHeight = Trim(ComboBox3.Text)
 
 
-        Thisdrawing = AcadApp.ActiveDocument
         Cjwzys("dorrezo_宋体", "宋体", 1, 0)
     End Sub
 
@@ -200,6 +200,7 @@ L0:
 
 
         ReturnPnt = Thisdrawing.Utility.GetPoint(, "指定位置")
+        If Err.Number <> 0 Then Exit Sub
 
         Dim PntStr As String, CmdStr As String
         ' Only X and Y are sent, as "x,y" rounded to 3 places; vbCrLf submits the point to

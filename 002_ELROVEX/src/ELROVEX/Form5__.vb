@@ -17,12 +17,12 @@ Public Class Form5节点
         ComboBox_AddItem(ComboBox1)
         QianZhui = ComboBox1.Text
 
+        Thisdrawing = AcadApp.ActiveDocument
         Layerobj = Thisdrawing.Layers.Add("syvarix-节点面积-线")
         Layerobj = Thisdrawing.Layers.Add("syvarix-节点面积-文字")
         LayerNm_Line = "syvarix-节点面积-线"
         LayerNm_Text = "syvarix-节点面积-文字"
         TextHeight = CDbl(Trim(ComboBox1.Text))
-        Thisdrawing = AcadApp.ActiveDocument
         Cjwzys("dorrezo_宋体", "宋体", 1, 0)
     End Sub
 
@@ -138,13 +138,16 @@ Public Class Form5节点
         Index(1) = 8 : Value(1) = LayerNm_Line
         Sset.SelectOnScreen(Index, Value)
         n = Sset.Count
+        ' Rows are built only for the polylines the loop below fills, at most 202.
+        If n > 202 Then n = 202
         If Count_TextBox > 0 Then
             ' Count_TextBox holds the number of rows built last time, and those boxes are removed
             ' by name before the new set is built.
             For i = 1 To Count_TextBox
-                Me.Controls.Remove(Me.Controls.Item("TextBoxNo" & i))
-                Me.Controls.Remove(Me.Controls.Item("TextBoxH" & i))
+                Me.Controls.Item("TextBoxNo" & i).Dispose()
+                Me.Controls.Item("TextBoxH" & i).Dispose()
             Next i
+            TextBoxCollection.Clear()
         End If
         AutoAddTextBox(n)
         Count_TextBox = n
@@ -189,13 +192,14 @@ Public Class Form5节点
         Dim SumArea As Double = 0         '合计
         Dim XY, X, Y
         ' Any error, such as a cancelled point pick or a height that won't convert to a number,
-        ' jumps to the end silently. Lines already written stay in the drawing.
+        ' jumps to the end silently; both come before any line is written.
         Err.Clear() : On Error GoTo Err_1
         ' There is nothing to place until Button5 has built the rows.
         If Count_TextBox = 0 Then Exit Sub
         MySettings()
         ForceForegroundWindow(AcadHwnd)
         Thisdrawing = AcadApp.ActiveDocument
+        For I = 1 To Count_TextBox : H_Num = Me.Controls("TextBoxH" & I).Text : Next
         XY = Thisdrawing.Utility.GetPoint(, "指定位置")
         X = XY(0) : Y = XY(1)
         TextHeight = ComboBox1.Text
