@@ -248,7 +248,7 @@ Public Class Form17扣门窗洞面积计算
             Str_Jcbg = Trim(Jcbg)
             If VBAPI.Left(Str_Jcbg, 1) = "." Then Str_Jcbg = "0" & Str_Jcbg
 
-            Jcbh = CDbl(TextBox7.Text) / 1000 
+            Jcbh = CDbl(TextBox7.Text) / 1000
             Str_Jcbh = Trim(Jcbh)
             If VBAPI.Left(Str_Jcbh, 1) = "." Then Str_Jcbh = "0" & Str_Jcbh
 

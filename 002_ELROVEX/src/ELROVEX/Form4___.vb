@@ -199,6 +199,7 @@ L0:
         Thisdrawing.ActiveLayer = Thisdrawing.Layers.Item("小锤蓝图-墙线")
 
 
+        Err.Clear()
         ReturnPnt = Thisdrawing.Utility.GetPoint(, "指定位置")
         If Err.Number <> 0 Then Exit Sub
 
