@@ -26,7 +26,7 @@ Public Class Form15砼修改与数据处理
         Dim ent As Object
         Dim Per1, XZ1, LayerNm1 As String, SumX As Double
         Dim n As Long, m As Long, Pos As Long
-        Dim Leng, Area, MyAngle As Double
+        Dim Leng, Area, MidNum As Double
         Dim FltrType(0) As Short, FltrData(0) As Object
         ' Under Resume Next a note whose value text will not convert to Double is left out, unmarked,
         ' instead of aborting the whole selection.
@@ -63,11 +63,11 @@ Public Class Form15砼修改与数据处理
                 If Pos > 0 Then
                     ' Reset first, because a failed conversion on the next line leaves the
                     ' previous note's value in place.
-                    MyAngle = 0
+                    MidNum = 0
                     Err.Clear()
-                    MyAngle = Mid(Per1, Pos + 1)
+                    MidNum = Mid(Per1, Pos + 1)
                     If Err.Number <> 0 Then GoTo MyNext
-                    SumX = SumX + MyAngle
+                    SumX = SumX + MidNum
                     ' The original colour is parked in Thickness so Button6 can put it back. A
                     ' text with thickness 0 keeps its magenta when restored, and a text summed
                     ' again keeps the colour parked first.
@@ -76,11 +76,11 @@ Public Class Form15砼修改与数据处理
                 Else
                     If InStr(Per1, ":") > 0 Then
                         Pos = InStr(Per1, ":")
-                        MyAngle = 0
+                        MidNum = 0
                         Err.Clear()
-                        MyAngle = Mid(Per1, Pos + 1)
+                        MidNum = Mid(Per1, Pos + 1)
                         If Err.Number <> 0 Then GoTo MyNext
-                        SumX = SumX + MyAngle
+                        SumX = SumX + MidNum
                         If TextObj.color <> AutoCAD.ACAD_COLOR.acMagenta Then TextObj.Thickness = TextObj.color
                         TextObj.color = AutoCAD.ACAD_COLOR.acMagenta  '紫红色
                     End If
@@ -116,7 +116,7 @@ MyNext:
         Dim ent As Object
         Dim Per1, XZ1 As String
         Dim n As Long, m As Long, Pos As Long
-        Dim Leng, Area, MyAngle As Double
+        Dim Leng, Area, MidNum As Double
         Dim FltrType(0) As Short, FltrData(0) As Object
         Dim Outxt() As String
         On Error Resume Next
@@ -157,17 +157,17 @@ MyNext:
                 ' gets an empty prefix.
                 QianZhui = VBAPI.Left(Per1, Pos)
                 QianZhui = QianZhui.Trim()
-                MyAngle = 0
+                MidNum = 0
                 ' A value that is not a number leaves the note out, unmarked.
                 Err.Clear()
                 If InStr(Per1, "=") > 1 Then
                     Pos = InStr(Per1, "=")
-                    MyAngle = Trim(Mid(Per1, Pos + 1))
+                    MidNum = Trim(Mid(Per1, Pos + 1))
                     If Err.Number <> 0 Then GoTo MyNext
                     If TextObj.color <> AutoCAD.ACAD_COLOR.acMagenta Then TextObj.Thickness = TextObj.color
                     TextObj.color = AutoCAD.ACAD_COLOR.acMagenta  '紫红色
                 Else
-                    MyAngle = Trim(Mid(Per1, Pos + 1))
+                    MidNum = Trim(Mid(Per1, Pos + 1))
                     If Err.Number <> 0 Then GoTo MyNext
                     If TextObj.color <> AutoCAD.ACAD_COLOR.acMagenta Then TextObj.Thickness = TextObj.color
                     TextObj.color = AutoCAD.ACAD_COLOR.acMagenta  '紫红色
@@ -179,7 +179,7 @@ MyNext:
                 ReDim Preserve Arry1(Count1)
                 ' Stored as "prefix,value" and split on the comma in GetSumCube, so a prefix that
                 ' holds a comma lands in the wrong category.
-                Arry1(Count1) = QianZhui & "," & CStr(MyAngle)
+                Arry1(Count1) = QianZhui & "," & CStr(MidNum)
                 Count1 = Count1 + 1
             End If
 MyNext:
@@ -191,8 +191,8 @@ MyNext:
         ReDim Outxt(m)
         For n = 0 To Count2 - 1
             QianZhui = FenLei(n)
-            MyAngle = GetSumCube(QianZhui)
-            Outxt(n) = QianZhui & Format(MyAngle, "0.000") & "立方米"
+            MidNum = GetSumCube(QianZhui)
+            Outxt(n) = QianZhui & Format(MidNum, "0.000") & "立方米"
             DoEvents()
         Next n
         '创建图层
@@ -243,19 +243,19 @@ MyNext:
     ''' "梁:,3.4" give 4.6 for "梁:".
     ''' </summary>
     Function GetSumCube(ByVal Leixing As String) As Double
-        Dim i1, i2 As Long, My1 As Double, My2 As Double, Sheep As Object, ZZ, XX As String
+        Dim i1, i2 As Long, MidNum As Double, SumNum As Double, MidArry As Object, QianZhui1, MidNum1 As String
         For i1 = 0 To Count1 - 1
-            Sheep = Split(Arry1(i1), ",")
-            ZZ = Sheep(0)
-            XX = Sheep(1)
-            If ZZ = Leixing Then
-                My1 = 0
-                My1 = XX
-                My2 = My2 + My1
+            MidArry = Split(Arry1(i1), ",")
+            QianZhui1 = MidArry(0)
+            MidNum1 = MidArry(1)
+            If QianZhui1 = Leixing Then
+                MidNum = 0
+                MidNum = MidNum1
+                SumNum = SumNum + MidNum
             End If
             DoEvents()
         Next i1
-        GetSumCube = My2
+        GetSumCube = SumNum
     End Function
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
@@ -264,7 +264,7 @@ MyNext:
         Dim ent As Object
         Dim Per1, XZ1 As String
         Dim n As Long, m As Long, Pos As Long
-        Dim Leng, Area, MyAngle As Double
+        Dim Leng, Area, MidNum As Double
         Dim FltrType(0) As Short, FltrData(0) As Object
         On Error Resume Next
         Cjwzys("dorrezo_宋体", "宋体", 1, 0)
@@ -293,9 +293,9 @@ MyNext:
                 Per1 = Mid(Per1, 1, Len(Per1) - 3)
                 If InStr(Per1, ":") > 0 Then
                     Pos = InStr(Per1, ":")
-                    MyAngle = 0
-                    MyAngle = Mid(Per1, Pos + 1)
-                    SumX = SumX + MyAngle
+                    MidNum = 0
+                    MidNum = Mid(Per1, Pos + 1)
+                    SumX = SumX + MidNum
                 End If
             End If
 MyNext:
@@ -344,7 +344,7 @@ MyNext:
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim Per1 As String
         Dim n As Long, m As Long, Pos As Long, SumX As Double
-        Dim Leng, Area, MyAngle As Double
+        Dim Leng, Area, MidNum As Double
         Dim FltrType(0) As Short, FltrData(0) As Object
         Dim Result As String, Answer As String
         Dim CellText As String
@@ -398,7 +398,7 @@ MyNext:
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         Dim Per1 As String
         Dim n As Long, m As Long, Pos As Long, SumX As Double
-        Dim Leng, Area, MyAngle As Double
+        Dim Leng, Area, MidNum As Double
         Dim FltrType(0) As Short, FltrData(0) As Object
         Dim Result As String, Answer As String
         Dim CellText As String
