@@ -219,13 +219,13 @@ EndTheForm:
     ' fewer, the line stays open and gets no area.
     If m >= 9 Then
       PL3dLine.Closed = True
-      PL3dine_Area(QianZhui)
+      PL3dLine_Area(QianZhui)
     End If
 EndTheSub:
     Err.Clear()
   End Sub
   '----------------------
-  Public Sub PL3dine_Area(ByVal QianZhui As String)
+  Public Sub PL3dLine_Area(ByVal QianZhui As String)
     On Error Resume Next
     Thisdrawing = AcadApp.ActiveDocument
     Dim VarArray = PL3dLine.Coordinates()

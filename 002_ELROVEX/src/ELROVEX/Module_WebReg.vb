@@ -3,7 +3,7 @@ Imports System.IO
 Imports System.Text
 Imports System.Management
 Imports System.Text.RegularExpressions
-Imports LitJSON
+Imports LitJson
 Namespace ELROVEX
 Module Module_WebReg
     Public susername As String = ""
@@ -23,8 +23,8 @@ Module Module_WebReg
     Public Url_Pay As String = ""
     Public Function GetWebRequest(ByVal url As String, ByVal method As String) As HttpWebRequest
         Dim request As HttpWebRequest = Nothing
-        Dim bob_https As Boolean = url.Contains("https")
-        If bob_https Then
+        Dim IsHttps As Boolean = url.Contains("https")
+        If IsHttps Then
             ServicePointManager.ServerCertificateValidationCallback = New Net.Security.RemoteCertificateValidationCallback(AddressOf CheckValidationResult)
             ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12 Or SecurityProtocolType.Tls11 Or SecurityProtocolType.Tls
             request = WebRequest.CreateDefault(New Uri(url))
