@@ -3,7 +3,7 @@ Imports System.Runtime.InteropServices
 Imports System.IO.File
 Imports System.Data.OleDb
 Imports System.Data.SqlClient
-Imports LitJSON
+Imports LitJson
 Imports Microsoft.VisualBasic.FileIO
 Imports System.Data.Sql
 
@@ -764,9 +764,7 @@ Module Module1
         Thisdrawing.ActiveTextStyle.GetFont(Aname, Abold, Aitalic, CharSet, PitchAndFamily)
         TextStyleobj.SetFont(ZiTi, Abold, Aitalic, CharSet, PitchAndFamily)  '设置字体
         TextStyleobj.Width = KuanDuBiLi  '设置宽度因子
-        Dim Pi As Double
-        Pi = 4 * Math.Atan(1)
-        TextStyleobj.ObliqueAngle = Jiaodu / 180 * Pi
+        TextStyleobj.ObliqueAngle = Jiaodu / 180 * Math.PI
     End Sub
     ''' <summary>
     ''' Repeats the on-screen pick until nothing is picked. Text not in dorrezo_宋体 is switched to
