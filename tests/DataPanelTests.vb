@@ -1,6 +1,6 @@
 ''' <summary>
-''' Area data panel Form6 and volume data panel Form15, as their toolboxes show them: jobs 33 to 41
-''' on labels in the form the other panels write them.
+''' Area data panel Form6 and volume data panel Form15, as their toolboxes show them, on labels in
+''' the form the other panels write them.
 ''' </summary>
 Public Class DataPanelTests
     Const Area = "|style=dorrezo_宋体|height=300|layer=syvarix-板面积-文字|at="

@@ -1,6 +1,5 @@
 ''' <summary>
-''' Jobs 2 to 4: sign-in, the licence check and registration, against the stand-in server
-''' (stubs/Server).
+''' Sign-in, the licence check and registration, against the stand-in server (stubs/Server).
 ''' </summary>
 Public Class LoginTests
     Implements IClassFixture(Of LoginServer)

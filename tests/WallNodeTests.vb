@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Wall panel Form4 (with its door and window deductions, Form17) and node panel Form5, as the area
-''' toolbox shows them: jobs 22 to 32.
+''' toolbox shows them.
 ''' </summary>
 Public Class WallNodeTests
     Const WallLine As String = "syvarix-墙面积-线", WallText As String = "syvarix-墙面积-文字"
